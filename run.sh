@@ -1,0 +1,38 @@
+#!/usr/bin/env bash
+# H0209QF 発注伝票入力: installs what is missing (as root), prepares the database, builds, then
+#   bash run.sh start   starts the program (database h0209qf)
+#   bash run.sh test    runs the tests under Xvfb on a fresh database h0209qf_test
+set -euo pipefail
+cd "$(dirname "$0")"
+need=""
+for p in mono-runtime mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n-cjk4.0-cil \
+         xvfb xauth postgresql fonts-ipafont-gothic; do
+  dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
+done
+if [ -n "$need" ]; then
+  apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $need >/dev/null
+fi
+# PostgreSQL stands in for the Oracle server.
+pg_ctlcluster 15 main start 2>/dev/null || true
+sql() { su postgres -c "psql -tAqc \"$1\""; }
+newdb() {
+  [ "$(sql "select 1 from pg_roles where rolname='h0209qf'")" = 1 ] || sql "create role h0209qf login password 'h0209qf'"
+  sql "create database $1 owner h0209qf" >/dev/null
+  PGPASSWORD=h0209qf psql -h localhost -U h0209qf "$1" -q -v ON_ERROR_STOP=1 \
+    -f src/db/schema.sql -f stubs/db/functions.sql -f stubs/db/sample.sql
+}
+export MONO_IOMAP=all FONTCONFIG_FILE="$PWD/stubs/fonts.conf"
+case "${1:-start}" in
+  start)
+    [ "$(sql "select 1 from pg_database where datname='h0209qf'")" = 1 ] || newdb h0209qf
+    dotnet build -nologo -v q src/H0209QF.vbproj
+    cd src/bin/Debug/net48 && exec mono H0209QF.exe ;;
+  test)
+    sql "drop database if exists h0209qf_test" >/dev/null; newdb h0209qf_test
+    export H0209QF_DB="Host=localhost;Database=h0209qf_test;Username=h0209qf;Password=h0209qf"
+    dotnet build -nologo -v q tests/H0209QF.Tests/H0209QF.Tests.vbproj
+    out=tests/H0209QF.Tests/bin/Debug/net48
+    # the runner sits beside the tests so that the program finds its INI folder at Application.StartupPath
+    cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$out"/
+    cd "$out" && xvfb-run -a -s "-screen 0 1600x1200x24" mono xunit.console.exe H0209QF.Tests.dll -parallel none -noshadow ;;
+esac

@@ -1,0 +1,97 @@
+Imports System.Reflection
+Imports System.Threading
+
+' Drives the program's own screen as a person would: the form is shown on one UI thread, its
+' handlers run as their events would run them, and modal dialogs are answered from a timer.
+Public Module Ui
+    Private mCtl As Control
+    Private ReadOnly mAnswers As New Queue(Of Action(Of Form))
+    Public ReadOnly Messages As New List(Of String)
+
+    ' Runs body on the UI thread and rethrows what it throws.
+    Public Sub OnUi(ByVal body As Action)
+        If mCtl Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim th As New Thread(Sub()
+                                     mCtl = New Control
+                                     mCtl.CreateControl()
+                                     Dim tmr As New Windows.Forms.Timer With {.Interval = 150}
+                                     AddHandler tmr.Tick, AddressOf Tick
+                                     tmr.Start()
+                                     ready.Set()
+                                     Application.Run()
+                                 End Sub)
+            th.IsBackground = True
+            th.SetApartmentState(ApartmentState.STA)
+            th.Start()
+            ready.WaitOne()
+        End If
+        Dim err As Exception = Nothing
+        mCtl.Invoke(Sub()
+                        Try
+                            mAnswers.Clear() : Messages.Clear()
+                            body()
+                        Catch ex As Exception
+                            err = ex
+                        End Try
+                    End Sub)
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+    End Sub
+
+    ' The program as it starts: the form shown, loaded and its masters read.
+    Public Function Start() As frmH0209QF
+        Dim frm As New frmH0209QF
+        frm.Show()
+        Pump()
+        Return frm
+    End Function
+
+    Public Sub Pump(Optional ByVal ms As Integer = 200)
+        Dim dtmEnd As Date = Date.Now.AddMilliseconds(ms)
+        Do While Date.Now < dtmEnd
+            Application.DoEvents()
+            Thread.Sleep(5)
+        Loop
+    End Sub
+
+    ' Calls a handler or routine of the form (or any object) by name, as its event would.
+    Public Function Run(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Dim mi As MethodInfo = target.GetType.GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Try
+            Return mi.Invoke(target, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ' An F-key or other key pressed on the form (KeyPreview) and released.
+    Public Sub Key(ByVal frm As frmH0209QF, ByVal k As Keys)
+        Run(frm, "frmH0209QF_KeyDown", frm, New KeyEventArgs(k))
+        Run(frm, "frmH0209QF_KeyUp", frm, New KeyEventArgs(k))
+    End Sub
+
+    ' Queues answers for the next modal dialogs, in order. A message box's text goes to Messages.
+    Public Sub Answer(ParamArray actions() As Action(Of Form))
+        For Each a In actions
+            mAnswers.Enqueue(a)
+        Next
+    End Sub
+
+    Public Function Reply(ByVal result As DialogResult) As Action(Of Form)
+        Return Sub(f) f.DialogResult = result
+    End Function
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        If mAnswers.Count = 0 Then Return
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            If f.Modal AndAlso f.Visible Then
+                Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                If fi IsNot Nothing Then Messages.Add(CStr(fi.GetValue(f)))
+                Dim a As Action(Of Form) = mAnswers.Dequeue
+                a(f)
+                Return
+            End If
+        Next
+    End Sub
+
+End Module
