@@ -25,14 +25,15 @@ export MONO_IOMAP=all FONTCONFIG_FILE="$PWD/stubs/fonts.conf"
 case "${1:-start}" in
   start)
     [ "$(sql "select 1 from pg_database where datname='h0209qf'")" = 1 ] || newdb h0209qf
-    dotnet build -nologo -v q src/H0209QF.vbproj
+    dotnet build -nologo -v q -clp:ErrorsOnly src/H0209QF.vbproj
     cd src/bin/Debug/net48 && exec mono H0209QF.exe ;;
   test)
     sql "drop database if exists h0209qf_test" >/dev/null; newdb h0209qf_test
     export H0209QF_DB="Host=localhost;Database=h0209qf_test;Username=h0209qf;Password=h0209qf"
-    dotnet build -nologo -v q tests/H0209QF.Tests/H0209QF.Tests.vbproj
+    dotnet build -nologo -v q -clp:ErrorsOnly tests/H0209QF.Tests/H0209QF.Tests.vbproj
     out=tests/H0209QF.Tests/bin/Debug/net48
     # the runner sits beside the tests so that the program finds its INI folder at Application.StartupPath
+    cp stubs/clsCommDB/INI/*.xml "$out"/INI/   # the shared settings as shipped
     cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$out"/
     cd "$out" && xvfb-run -a -s "-screen 0 1600x1200x24" mono xunit.console.exe H0209QF.Tests.dll -parallel none -noshadow ;;
 esac

@@ -3,10 +3,6 @@ Imports Xunit
 ' J1, J2, J12, J13: the screen as it starts, closes, changes staff and takes keys.
 Public Class StartTests
 
-    Private Shared Function IniFile() As String
-        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI", "H0209QF_共通設定.xml")
-    End Function
-
     <Fact>
     Public Sub StartShowsHeaderMastersAndDefaults()
         OnUi(Sub()
@@ -30,20 +26,15 @@ Public Class StartTests
 
     <Fact>
     Public Sub F1ClosesAndWritesStaffBack()
-        Dim strSaved As String = IO.File.ReadAllText(IniFile)
-        Try
-            OnUi(Sub()
-                     Dim frm = Start()
-                     glngIni担当者 = 2
-                     Key(frm, Keys.F1)
-                     Pump()
-                     Assert.False(frm.Visible)
-                     Assert.Equal(ConnectionState.Closed, gobjCommDB.mcnnMate.State)
-                 End Sub)
-            Assert.Contains("<Xml担当者>2</Xml担当者>", IO.File.ReadAllText(IniFile))
-        Finally
-            IO.File.WriteAllText(IniFile, strSaved)
-        End Try
+        OnUi(Sub()
+                 Dim frm = Start()
+                 glngIni担当者 = 2
+                 Key(frm, Keys.F1)
+                 Pump()
+                 Assert.False(frm.Visible)
+                 Assert.Equal(ConnectionState.Closed, gobjCommDB.mcnnMate.State)
+             End Sub)
+        Assert.Contains("<Xml担当者>2</Xml担当者>", IO.File.ReadAllText(IniFile))
     End Sub
 
     ' Shift+F1: the staff picked in the master search takes over the header after that staff's password.

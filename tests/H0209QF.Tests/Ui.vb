@@ -38,8 +38,14 @@ Public Module Ui
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
-    ' The program as it starts: the form shown, loaded and its masters read.
+    Public ReadOnly IniFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI", "H0209QF_共通設定.xml")
+    Private mstrIni As String
+
+    ' The program as it starts, with the shared settings as shipped: the form shown, loaded and its masters read.
     Public Function Start() As frmH0209QF
+        If mstrIni Is Nothing Then mstrIni = IO.File.ReadAllText(IniFile)
+        IO.File.WriteAllText(IniFile, mstrIni)
+        gobjCommDB = Nothing
         Dim frm As New frmH0209QF
         frm.Show()
         Pump()
