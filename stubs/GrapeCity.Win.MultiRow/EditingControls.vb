@@ -25,7 +25,7 @@ Public Class NumericUpDownEditingControl
         For Each c As Control In Controls
             If TypeOf c Is TextBoxBase Then
                 If Not mblnSpin Then c.Width = ClientSize.Width
-                DirectCast(c, TextBoxBase).Invalidate()
+                c.Invalidate()
             Else
                 c.Visible = mblnSpin
             End If

@@ -266,11 +266,15 @@ Public Class GcMultiRow
             If k IsNot Nothing Then
                 ControlPaint.DrawCheckBox(g, rc.X + (rc.Width - 13) \ 2, rc.Y + (rc.Height - 13) \ 2, 13, 13, If(k.Checked, ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
             Else
+                ' 代わりの書体で幅が少し足りない文字（13 桁の商品コードなど）は 3/4 まで縮める
+                Dim t = c.DisplayText(), f = StyleFont(l), w = g.MeasureString(t, f).Width
+                If w > rc.Width - 4 Then f = New Font(f.FontFamily, f.Size * Math.Max(0.75F, (rc.Width - 4) / w), f.Style)
                 Using sf As New StringFormat(StringFormatFlags.NoWrap), fb As New SolidBrush(fore)
                     sf.LineAlignment = StringAlignment.Center
                     sf.Alignment = CType(AlignIx(l), StringAlignment)
-                    g.DrawString(c.DisplayText(), StyleFont(l), fb, New RectangleF(rc.X + 2, rc.Y, rc.Width - 4, rc.Height), sf)
+                    g.DrawString(t, f, fb, New RectangleF(rc.X + 2, rc.Y, rc.Width - 4, rc.Height), sf)
                 End Using
+                If w > rc.Width - 4 Then f.Dispose()
             End If
             Dim bd = l.Select(Function(x) x.Border).FirstOrDefault(Function(x) x IsNot Nothing)
             If bd IsNot Nothing AndAlso bd.Outline.Style <> LineStyle.None Then
@@ -337,7 +341,8 @@ Public Class GcMultiRow
         If mctlEdit Is Nothing Then Return
         Dim ed = mctlEdit
         mctlEdit = Nothing
-        If ed.ContainsFocus Then Focus()
+        ' モーダル画面の後などで実際のフォーカスがなくても、フォームの ActiveControl なら格子へ
+        If ed.ContainsFocus OrElse FindForm()?.ActiveControl Is ed Then Focus()
         ed.Visible = False
         Invalidate()
     End Sub

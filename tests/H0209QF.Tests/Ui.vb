@@ -76,6 +76,19 @@ Public Module Ui
         Run(frm, "frmH0209QF_KeyUp", frm, New KeyEventArgs(k))
     End Sub
 
+    ' Types text into the grid's current cell key by key, then presses Enter.
+    Public Sub TypeCell(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal text As String)
+        For Each c As Char In text
+            Run(grid, "OnKeyPress", New KeyPressEventArgs(c))
+        Next
+        GridKey(grid, Keys.Enter)
+    End Sub
+
+    ' A key in the grid: Enter and Up/Down are the grid's own, other keys reach the editing control's handlers.
+    Public Sub GridKey(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal k As Keys)
+        If Not CBool(Run(grid, "ProcessCmdKey", New Message, k)) Then Run(grid, "OnKeyDown", New KeyEventArgs(k))
+    End Sub
+
     ' Queues answers for the next modal dialogs, in order. A message box's text goes to Messages.
     Public Sub Answer(ParamArray actions() As Action(Of Form))
         For Each a In actions
