@@ -41,8 +41,11 @@ Public Module Ui
     Public ReadOnly IniFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI", "H0209QF_共通設定.xml")
     Private mstrIni As String
 
-    ' The program as it starts, with the shared settings as shipped: the form shown, loaded and its masters read.
+    ' The program as it starts (earlier screens closed), with the shared settings as shipped: the form shown, loaded and its masters read.
     Public Function Start() As frmH0209QF
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
+            f.Close()
+        Next
         If mstrIni Is Nothing Then mstrIni = IO.File.ReadAllText(IniFile)
         IO.File.WriteAllText(IniFile, mstrIni)
         gobjCommDB = Nothing
