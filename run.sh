@@ -6,7 +6,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 need=""
 for p in mono-runtime mono-devel libmono-system-windows-forms4.0-cil libmono-system-data4.0-cil libmono-i18n-cjk4.0-cil \
-         xvfb xauth postgresql fonts-ipafont-gothic; do
+         xvfb postgresql fonts-ipafont-gothic; do
   dpkg -s "$p" >/dev/null 2>&1 || need="$need $p"
 done
 if [ -n "$need" ]; then
@@ -35,5 +35,10 @@ case "${1:-start}" in
     # the runner sits beside the tests so that the program finds its INI folder at Application.StartupPath
     cp stubs/clsCommDB/INI/*.xml "$out"/INI/   # the shared settings as shipped
     cp -n ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* "$out"/
-    cd "$out" && xvfb-run -a -s "-screen 0 1600x1200x24" mono xunit.console.exe H0209QF.Tests.dll -parallel none -noshadow ;;
+    # a screen of its own for the forms: Xvfb picks a free display and writes its number once ready
+    rm -f "$out/display"
+    Xvfb -displayfd 1 -screen 0 1600x1200x24 -nolisten tcp >"$out/display" 2>/dev/null & xpid=$!
+    trap 'kill $xpid' EXIT
+    while [ ! -s "$out/display" ]; do sleep 0.2; done
+    cd "$out" && DISPLAY=:$(cat display) mono xunit.console.exe H0209QF.Tests.dll -parallel none -noshadow -verbose ;;
 esac

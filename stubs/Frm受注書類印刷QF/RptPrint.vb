@@ -1,5 +1,5 @@
 ' Stand-in for the company's Frm受注書類印刷QF assembly: the preview window that shows the pages of
-' all the reports one after another (PgUp/PgDn, Home/End, F12 印刷, Esc/F1 閉じる).
+' all the reports one after another (PgUp/PgDn, Home/End, Esc/F1 閉じる).
 Imports GrapeCity.ActiveReports
 
 Public Class RptPrint
@@ -23,9 +23,9 @@ Public Class RptPrint
         Size = New Size(720, Math.Min(960, Screen.PrimaryScreen.WorkingArea.Height))
         StartPosition = FormStartPosition.CenterScreen
         Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 38}
-        Dim keyBtn() As Keys = {Keys.F1, Keys.PageUp, Keys.PageDown, Keys.F12}
-        Dim strBtn() As String = {"F1 閉じる", "PgUp 前頁", "PgDn 次頁", "F12 印刷"}
-        For i As Integer = 0 To 3
+        Dim keyBtn() As Keys = {Keys.F1, Keys.PageUp, Keys.PageDown}
+        Dim strBtn() As String = {"F1 閉じる", "PgUp 前頁", "PgDn 次頁"}
+        For i As Integer = 0 To 2
             Dim k As Keys = keyBtn(i)
             Dim btn As New Button With {.Text = strBtn(i), .Size = New Size(100, 30)}
             AddHandler btn.Click, Sub() fncKey(k)
@@ -73,27 +73,10 @@ Public Class RptPrint
             Case Keys.PageDown : PageIndex += 1
             Case Keys.Home : PageIndex = 0
             Case Keys.End : PageIndex = PageCount - 1
-            Case Keys.F12 : subPrint()
             Case Else : Return False
         End Select
         Return True
     End Function
-
-    Private Sub subPrint()
-        Dim intNo As Integer = 0
-        Try
-            Using doc As New Printing.PrintDocument With {.DocumentName = Text}, dlg As New PrintDialog With {.Document = doc, .UseEXDialog = True}
-                AddHandler doc.PrintPage, Sub(s, e)
-                                              Pages(intNo).Item1.DrawPage(e.Graphics, Pages(intNo).Item2)
-                                              intNo += 1
-                                              e.HasMorePages = intNo < PageCount
-                                          End Sub
-                If PageCount > 0 AndAlso dlg.ShowDialog(Me) = DialogResult.OK Then doc.Print()
-            End Using
-        Catch ex As Exception
-            MessageBox.Show(Me, ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
-        End Try
-    End Sub
 
     Private Sub picPage_Resize(sender As Object, e As EventArgs) Handles picPage.Resize
         picPage.Invalidate()

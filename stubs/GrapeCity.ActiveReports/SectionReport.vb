@@ -1,5 +1,5 @@
 ' Stand-in for GrapeCity ActiveReports (SectionReport): a report that lays out its own pages and
-' draws them on a Graphics in 1/100 inch units (A4 portrait), for the preview and the printer.
+' draws them on a Graphics in 1/100 inch units (A4 portrait), for the preview.
 Public Class SectionReport
     Public Property DataSource As Object
     Public PageWidth As Integer = 827

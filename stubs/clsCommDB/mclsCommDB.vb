@@ -20,9 +20,8 @@ Public Class mclsCommDB
     Private mstrXmlPath As String
 
     Public Sub New()
-        ' 設定ファイル: 環境変数 H0209QF_COMMON_XML、なければ実行フォルダの INI 下
-        mstrXmlPath = Environment.GetEnvironmentVariable("H0209QF_COMMON_XML")
-        If String.IsNullOrEmpty(mstrXmlPath) Then mstrXmlPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI", "H0209QF_共通設定.xml")
+        ' 設定ファイル: 実行フォルダの INI 下
+        mstrXmlPath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI", "H0209QF_共通設定.xml")
         Using sr As New StreamReader(mstrXmlPath)
             Xml初期設定 = CType(New XmlSerializer(GetType(XmlIni)).Deserialize(sr), XmlIni)
         End Using

@@ -7,6 +7,8 @@ Public Module Ui
     Private mCtl As Control
     Private ReadOnly mAnswers As New Queue(Of Action(Of Form))
     Public ReadOnly Messages As New List(Of String)
+    Private mblnPending As Boolean
+    Private mintIdle As Integer
 
     ' Runs body on the UI thread and rethrows what it throws.
     Public Sub OnUi(ByVal body As Action)
@@ -103,17 +105,28 @@ Public Module Ui
         Return Sub(f) f.DialogResult = result
     End Function
 
+    ' Answers the innermost open dialog (a message box shown by a dialog being answered comes first).
+    ' The answer runs from the message loop, not inside the timer, so that the timer goes on while it
+    ' shows further dialogs. A dialog nobody answers is closed after a few seconds and noted, so that
+    ' the test fails instead of hanging.
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-        If mAnswers.Count = 0 Then Return
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
-            If f.Modal AndAlso f.Visible Then
-                Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                If fi IsNot Nothing Then Messages.Add(CStr(fi.GetValue(f)))
-                Dim a As Action(Of Form) = mAnswers.Dequeue
-                a(f)
-                Return
-            End If
-        Next
+        If mblnPending Then Return
+        Dim f As Form = Application.OpenForms.Cast(Of Form).Reverse.FirstOrDefault(Function(x) x.Modal AndAlso x.Visible)
+        If f Is Nothing Then mintIdle = 0 : Return
+        Dim fi As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Dim strText As String = If(fi Is Nothing, f.Text, CStr(fi.GetValue(f)))
+        If mAnswers.Count = 0 Then
+            mintIdle += 1
+            If mintIdle > 20 Then Messages.Add("unanswered: " & strText) : f.DialogResult = DialogResult.Cancel
+            Return
+        End If
+        If fi IsNot Nothing Then Messages.Add(strText)
+        Dim a As Action(Of Form) = mAnswers.Dequeue
+        mblnPending = True : mintIdle = 0
+        mCtl.BeginInvoke(Sub()
+                             mblnPending = False
+                             a(f)
+                         End Sub)
     End Sub
 
 End Module
