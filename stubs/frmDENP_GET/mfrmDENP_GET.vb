@@ -52,8 +52,10 @@ Public Class mfrmDENP_GET
         gintOut店舗 = 0
         gintOut伝票番号 = 0
         gintOut仕入先 = 0
+        ' 原価計は画面の原価計と同じ (値引行は -原単価、内税行は税込原単価)
         Dim strSQL As String = "SELECT A.S_DATE, A.TENPO, A.KUBN, A.SIIRE, MAX(B.NM) AS SIIRE_NM, A.DENP," &
-            " COUNT(*) AS GYOSU, SUM(A.KOSU * A.DKIN) AS GENKA" &
+            " COUNT(*) AS GYOSU, SUM(CASE WHEN A.KIKAKCD4 = 4 THEN -1 ELSE A.KOSU END" &
+            " * CASE WHEN A.TAXKUBN = 1 THEN A.DKINS ELSE A.DKIN END) AS GENKA" &
             " FROM HACYU A LEFT JOIN SIIRE B ON B.KAISYA = A.KAISYA AND B.CD = A.SIIRE" &
             " WHERE A.KAISYA = :KAISYA AND A.DELDATE = 0"
         Dim objPrm As New List(Of Object) From {"KAISYA", gintInIKaisya}

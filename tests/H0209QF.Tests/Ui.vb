@@ -43,13 +43,14 @@ Public Module Ui
     Public ReadOnly IniFile As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI", "H0209QF_共通設定.xml")
     Private mstrIni As String
 
-    ' The program as it starts (earlier screens closed), with the shared settings as shipped: the form shown, loaded and its masters read.
-    Public Function Start() As frmH0209QF
+    ' The program as it starts (earlier screens closed), with the shared settings as shipped (or with a 伝票変更 password):
+    ' the form shown, loaded and its masters read.
+    Public Function Start(Optional ByVal intPass As Integer = 0) As frmH0209QF
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             f.Close()
         Next
         If mstrIni Is Nothing Then mstrIni = IO.File.ReadAllText(IniFile)
-        IO.File.WriteAllText(IniFile, mstrIni)
+        IO.File.WriteAllText(IniFile, mstrIni.Replace("<Xml伝票変更Pass>0<", "<Xml伝票変更Pass>" & intPass & "<"))
         gobjCommDB = Nothing
         Dim frm As New frmH0209QF
         frm.Show()
@@ -89,9 +90,10 @@ Public Module Ui
         GridKey(grid, Keys.Enter)
     End Sub
 
-    ' A key in the grid: Enter and Up/Down are the grid's own, other keys reach the editing control's handlers.
+    ' A key in the grid: Enter and Up/Down are the grid's own, other keys reach the editing control's handlers
+    ' (the open editing control has the focus; without one the grid starts the edit).
     Public Sub GridKey(ByVal grid As GrapeCity.Win.MultiRow.GcMultiRow, ByVal k As Keys)
-        If Not CBool(Run(grid, "ProcessCmdKey", New Message, k)) Then Run(grid, "OnKeyDown", New KeyEventArgs(k))
+        If Not CBool(Run(grid, "ProcessCmdKey", New Message, k)) Then Run(If(grid.EditingControl, grid), "OnKeyDown", New KeyEventArgs(k))
     End Sub
 
     ' Queues answers for the next modal dialogs, in order. A message box's text goes to Messages.
