@@ -7,11 +7,7 @@ Imports NpgsqlTypes
 
 Public Enum OracleDbType
     [Decimal]
-    Int32
-    Int64
     Varchar2
-    [Char]
-    [Date]
 End Enum
 
 Public Class OracleParameter
@@ -40,8 +36,8 @@ Public Class OracleCommand
     Public ReadOnly Parameters As New OracleParameterCollection
 
     ' OracleDbType の順に: Npgsql の型と値の型 (文字列は型を決めずに送り、サーバーが文脈で決める)
-    Private Shared mtypNpg() As NpgsqlDbType = {NpgsqlDbType.Numeric, NpgsqlDbType.Integer, NpgsqlDbType.Bigint, NpgsqlDbType.Unknown, NpgsqlDbType.Unknown, NpgsqlDbType.Timestamp}
-    Private Shared mtypVal() As Type = {GetType(Decimal), GetType(Integer), GetType(Long), GetType(String), GetType(String), GetType(DateTime)}
+    Private Shared mtypNpg() As NpgsqlDbType = {NpgsqlDbType.Numeric, NpgsqlDbType.Unknown}
+    Private Shared mtypVal() As Type = {GetType(Decimal), GetType(String)}
 
     Public Sub New(Optional strSQL As String = "", Optional cnn As OracleConnection = Nothing)
         CommandText = strSQL
