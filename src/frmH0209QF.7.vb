@@ -282,7 +282,7 @@ Partial Public Class frmH0209QF
             strSQL = strSQL & "   AND SYOHN.HINBAN like '" & Replace(strHinban, "'", "''") & "%'"
         End If
         ' Only products with DELDATE 0 are returned.
-        strSQL = strSQL & " AND DELDATE = 0"
+        strSQL = strSQL & " AND SYOHN.DELDATE = 0"
 
         Call gobjTenpo.pfcSQL_DataTable_EXEC(strSQL, objDt)
 

@@ -3,10 +3,10 @@ Imports Xunit
 ' Issue 3: lines typed into the detail grid of a new slip.
 Public Class GridTests
 
-    ' A new slip for supplier 1001 with the grid open on its first line.
-    Friend Shared Function NewSlip() As frmH0209QF
+    ' A new slip for supplier 1001 (or the one given) with the grid open on its first line.
+    Friend Shared Function NewSlip(Optional ByVal strSiire As String = "1001") As frmH0209QF
         Dim frm = Start()
-        frm.txtSiire.Text = "1001"
+        frm.txtSiire.Text = strSiire
         Run(frm, "txtSiire_Validated", frm.txtSiire, EventArgs.Empty)
         frm.txtDenp.Text = ""
         Run(frm, "txtDenp_KeyDown", frm.txtDenp, New KeyEventArgs(Keys.Enter))
