@@ -17,7 +17,7 @@ Public Class frmQuickSyohn
     Public gudtInSiire As SIIRE_Data
     Public glngInCD As Long
     Public gintInMaker As Integer
-    ' glngInTanto, gstrInPGMID, gintIn端数処理, gintInKinkyu and gdtbSIIRE are kept for the callers.
+    ' glngInTanto, gstrInPGMID, gintInKinkyu and gdtbSIIRE are kept for the callers.
     Public gstrInPGMID As String = ""
     Public gintIn端数処理 As Integer
     Public gintInKinkyu As Integer
@@ -89,6 +89,13 @@ Public Class frmQuickSyohn
     End Sub
 
     ' Checks the input and inserts the SYOHN row; closes with gblnOutFlag True, or shows why not in lblMsg.
+    ' 端数処理 0:切捨 1:四捨五入 2:切上
+    Private Function fnc端数(ByVal decKin As Decimal) As Decimal
+        If gintIn端数処理 = 1 Then Return Math.Round(decKin, MidpointRounding.AwayFromZero)
+        If gintIn端数処理 = 2 Then Return Math.Ceiling(decKin)
+        Return Math.Truncate(decKin)
+    End Function
+
     Public Function pfcRegister() As Boolean
         Dim decIRISUU, decDKIN, decUKIN As Decimal
         Dim ctlErr As Control = Nothing
@@ -112,15 +119,23 @@ Public Class frmQuickSyohn
         Dim strSQL As String = "INSERT INTO SYOHN (KAISYA, TENPO, CD, NM, HINBAN, COLOR, SSIZE, TEIKA, SIIRE, ITAK, MAKER," &
             " BUMON, SIRTAX, IRISUU, UKIN, UKINS, DKIN, DKINS, KIKAKCD6, COLONO, SIZENO, KISETU, TANI, HMINSUU, HMAXSUU, DELDATE)" &
             " VALUES (:KAISYA, :TENPO, :CD, :NM, :HINBAN, '', '', :UKIN, :SIIRE, 0, :MAKER," &
-            " :BUMON, 0, :IRISUU, :UKIN, :UKIN, :DKIN, :DKIN, 0, 0, 0, 0, 0, 0, 0, 0)"
+            " :BUMON, 0, :IRISUU, :UKIN, :UKINS, :DKIN, :DKINS, 0, 0, 0, 0, 0, 0, 0, 0)"
         Dim cnn = CommDB.mcnnMate
         Dim blnOpen As Boolean = cnn.State <> ConnectionState.Open
         Try
             If blnOpen Then cnn.Open()
+            ' 税率 (TAXMF の今日の率、部門の行がなければ部門0) で税込・税抜のもう一方を求める。内税の仕入先は入力が税込
+            Dim decRate As Decimal = CDec(If(fncCmd(cnn, "SELECT RATE FROM TAXMF WHERE KAISYA = :KAISYA AND BUMON IN (:BUMON, 0)" &
+                " AND SDATE <= :SDATE ORDER BY BUMON DESC, SDATE DESC", {"KAISYA", Val(CommDB.Xml初期設定.Xml会社), "BUMON", Val(cboBUMON.Text),
+                "SDATE", CDec(Today.ToString("yyyyMMdd"))}).ExecuteScalar, 0D))
+            Dim decK() As Decimal = {decDKIN, decUKIN}, decS() As Decimal = {decDKIN, decUKIN}
+            For i As Integer = 0 To 1
+                If gudtInSiire.mintSOUGAKU = 1 Then decK(i) = fnc端数(decS(i) * 100 / (100 + decRate)) Else decS(i) = fnc端数(decK(i) * (100 + decRate) / 100)
+            Next
             fncCmd(cnn, strSQL, {"KAISYA", Val(CommDB.Xml初期設定.Xml会社), "TENPO", If(gintInSyohnTenpoLock = 1, 0, gintInTenpo),
-                   "CD", glngInCD, "NM", txtNM.Text.Trim, "HINBAN", txtHINBAN.Text.Trim, "UKIN", decUKIN,
+                   "CD", glngInCD, "NM", txtNM.Text.Trim, "HINBAN", txtHINBAN.Text.Trim, "UKIN", decK(1), "UKINS", decS(1),
                    "SIIRE", gudtInSiire.mintCD, "MAKER", gintInMaker, "BUMON", Val(cboBUMON.Text),
-                   "IRISUU", decIRISUU, "DKIN", decDKIN}).ExecuteNonQuery()
+                   "IRISUU", decIRISUU, "DKIN", decK(0), "DKINS", decS(0)}).ExecuteNonQuery()
         Catch ex As Exception
             CommDB.psbログ出力ERR("FrmSyohn_Quick", strSQL, ex)
             lblMsg.Text = "登録できません: " & ex.Message

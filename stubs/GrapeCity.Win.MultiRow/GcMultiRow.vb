@@ -498,6 +498,8 @@ Public Class GcMultiRow
         If mctlEdit Is Nothing Then
             If e.KeyChar = " "c AndAlso TypeOf CurrentCell Is CheckBoxCell Then ContentClick() : Return
             If e.KeyChar < " "c OrElse Not BeginEdit() Then Return
+            ' 打鍵で始めた編集は、打った文字が元の値に置き換わる
+            EditBox()?.SelectAll()
         End If
         DirectCast(mctlEdit, IEdit).Press(e)
         If e.Handled OrElse mctlEdit Is Nothing Then Return

@@ -72,6 +72,7 @@ Public Class ProductLineTests
                         End Sub)
                  Product(g, "4901234000100")
                  Assert.Equal({"新商品", "6", "200", "300", "10"}, {"JAN_NM", "IRISUU", "DKIN", "UKIN", "BUMON"}.Select(Function(n) CStr(g(0, n).Value)))
+                 Assert.Equal({220D, 330D}, {gudtMeisai(1).decDKINS, gudtMeisai(1).decUKINS})
 
                  ClickCell(g, 1, "KUBN")
                  Answer(Sub(f)
