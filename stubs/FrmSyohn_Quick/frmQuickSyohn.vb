@@ -4,7 +4,7 @@
 ' stored as the tax-included ones). Keys: Enter goes to the next field and registers from 売単価,
 ' Home on 部門 opens the 部門 search (gFrmMs_Get), F12 registers, Esc / F1 cancels.
 Public Class frmQuickSyohn
-    Inherits Form
+    Inherits frmDlg
 
     Public Structure SIIRE_Data
         Public mintCD As Integer
@@ -38,19 +38,16 @@ Public Class frmQuickSyohn
     Public txtIRISUU As New TextBox With {.Width = 100, .TextAlign = HorizontalAlignment.Right}
     Public txtDKIN As New TextBox With {.Width = 100, .TextAlign = HorizontalAlignment.Right}
     Public txtUKIN As New TextBox With {.Width = 100, .TextAlign = HorizontalAlignment.Right}
-    Public WithEvents btnOK As New Button With {.Text = "登録(F12)"}
-    Public WithEvents btnCancel As New Button With {.Text = "取消(F1)"}
     Public lblMsg As New Label With {.ForeColor = Color.Red}
     Private lblCD As New Label, lblSiire As New Label, lblDKIN As New Label, lblUKIN As New Label
 
     Public Sub New()
+        MyBase.New("登録(F12)")
         Text = "商品簡易登録"
         ClientSize = New Size(480, 320)
         StartPosition = FormStartPosition.Manual
         FormBorderStyle = FormBorderStyle.FixedDialog
         MaximizeBox = False
-        MinimizeBox = False
-        ShowInTaskbar = False
         Dim tbl As New TableLayoutPanel With {.Dock = DockStyle.Fill, .ColumnCount = 2, .Padding = New Padding(8)}
         Dim objC() As Object = {"商品コード", lblCD, "仕入先", lblSiire, "商品名", txtNM, "品番", txtHINBAN,
                                 "部門 (Home 検索)", cboBUMON, "入数", txtIRISUU, lblDKIN, txtDKIN, lblUKIN, txtUKIN}
@@ -66,8 +63,7 @@ Public Class frmQuickSyohn
         lblMsg.AutoSize = True
         tbl.Controls.Add(lblMsg)
         tbl.SetColumnSpan(lblMsg, 2)
-        Controls.Add(tbl)
-        subButtons(Me, btnCancel, btnOK)
+        subLayout(tbl)
     End Sub
 
     Protected Overrides Sub OnLoad(e As EventArgs)
@@ -143,14 +139,16 @@ Public Class frmQuickSyohn
         Finally
             If blnOpen Then cnn.Close()
         End Try
-        gblnOutFlag = True
-        DialogResult = DialogResult.OK
+        subClose(True)
         Return True
     End Function
 
-    Public Sub psbCancel()
-        gblnOutFlag = False
-        DialogResult = DialogResult.Cancel
+    Protected Overrides Sub subOut(blnOK As Boolean)
+        gblnOutFlag = blnOK
+    End Sub
+
+    Protected Overrides Sub subOK()
+        pfcRegister()
     End Sub
 
     ' 部門 search with the shared master dialog; a pick is set in the combo and 入数 is next.
@@ -169,10 +167,8 @@ Public Class frmQuickSyohn
         If cboBUMON.SelectedIndex < 0 Then cboBUMON.Focus() Else txtIRISUU.Focus()
     End Sub
 
-    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+    Protected Overrides Function fncKey(keyData As Keys) As Boolean
         Select Case keyData
-            Case Keys.Escape, Keys.F1
-                psbCancel()
             Case Keys.F12
                 pfcRegister()
             Case Keys.Enter
@@ -182,20 +178,12 @@ Public Class frmQuickSyohn
                     SelectNextControl(ActiveControl, True, True, True, True)
                 End If
             Case Keys.Home
-                If ActiveControl IsNot cboBUMON Then Return MyBase.ProcessCmdKey(msg, keyData)
+                If ActiveControl IsNot cboBUMON Then Return False
                 subBumonSearch()
             Case Else
-                Return MyBase.ProcessCmdKey(msg, keyData)
+                Return False
         End Select
         Return True
     End Function
-
-    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        pfcRegister()
-    End Sub
-
-    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        psbCancel()
-    End Sub
 
 End Class

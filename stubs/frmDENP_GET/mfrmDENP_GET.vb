@@ -5,7 +5,7 @@
 Imports Oracle.DataAccess.Client
 
 Public Class mfrmDENP_GET
-    Inherits Form
+    Inherits frmList
 
     Public mcnnMate As OracleConnection
     ' gintInMode, gintInDenpNo and gintIn伝票日付 are kept for the callers (the list is by 処理日付).
@@ -26,20 +26,13 @@ Public Class mfrmDENP_GET
     Public gintOut伝票番号 As Integer
     Public gintOut仕入先 As Integer
 
-    Public WithEvents dgvList As DataGridView = fncGrid()
-    Public WithEvents btnOK As New Button With {.Text = "選択(Enter)"}
-    Public WithEvents btnCancel As New Button With {.Text = "取消(F1)"}
     Private lblCond As New Label With {.Dock = DockStyle.Top, .Height = 26, .TextAlign = ContentAlignment.MiddleLeft}
 
     Public Sub New()
+        MyBase.New("選択(Enter)")
         Text = "発注伝票検索"
         Size = New Size(720, 450)
-        StartPosition = FormStartPosition.CenterParent
-        ShowInTaskbar = False
-        MinimizeBox = False
-        Controls.Add(dgvList)
-        Controls.Add(lblCond)
-        subButtons(Me, btnCancel, btnOK)
+        subLayout(dgvList, lblCond)
     End Sub
 
     ' Each showing starts without a result and searches afresh.
@@ -52,6 +45,11 @@ Public Class mfrmDENP_GET
         gintOut店舗 = 0
         gintOut伝票番号 = 0
         gintOut仕入先 = 0
+        subList()
+        dgvList.Focus()
+    End Sub
+
+    Public Overrides Sub subList()
         ' 原価計は画面の原価計と同じ (値引行は -原単価、内税行は税込原単価)
         Dim strSQL As String = "SELECT A.S_DATE, A.TENPO, A.KUBN, A.SIIRE, MAX(B.NM) AS SIIRE_NM, A.DENP," &
             " COUNT(*) AS GYOSU, SUM(CASE WHEN A.KIKAKCD4 = 4 THEN -1 ELSE A.KOSU END" &
@@ -71,54 +69,30 @@ Public Class mfrmDENP_GET
             End If
         Next
         lblCond.Text = "条件" & If(strCond = "", "  なし", strCond)
-        subBind(dgvList, fncTable(mcnnMate, strSQL & " GROUP BY A.S_DATE, A.TENPO, A.KUBN, A.SIIRE, A.DENP" &
+        subBind(fncTable(mcnnMate, strSQL & " GROUP BY A.S_DATE, A.TENPO, A.KUBN, A.SIIRE, A.DENP" &
                 " ORDER BY A.S_DATE DESC, A.DENP DESC", objPrm.ToArray),
                 "処理日付", "店舗", "区分", "仕入先", "仕入先名", "伝票番号", "行数", "原価計")
         dgvList.Columns(0).DefaultCellStyle.Format = "0000/00/00"
         dgvList.Columns(7).DefaultCellStyle.Format = "#,0"
         dgvList.AutoResizeColumns()
-        dgvList.Focus()
     End Sub
 
     ' Picks row intRow (0-based; none given = the current row) and closes.
-    Public Sub psbSelect(ParamArray intRow() As Integer)
-        If intRow.Length > 0 Then dgvList.CurrentCell = dgvList.Rows(intRow(0)).Cells(0)
-        If dgvList.CurrentRow Is Nothing Then Exit Sub
-        With dgvList.CurrentRow
+    Public Overrides Sub psbSelect(ParamArray intRow() As Integer)
+        Dim row As DataGridViewRow = fncRow(intRow)
+        If row Is Nothing Then Exit Sub
+        With row
             gintOut処理日付 = CInt(.Cells(0).Value)
             gintOut店舗 = CInt(.Cells(1).Value)
             gintOut区分 = CInt(.Cells(2).Value)
             gintOut仕入先 = CInt(.Cells(3).Value)
             gintOut伝票番号 = CInt(.Cells(5).Value)
         End With
-        gblnOutFlag = True
-        DialogResult = DialogResult.OK
+        subClose(True)
     End Sub
 
-    Public Sub psbCancel()
-        gblnOutFlag = False
-        DialogResult = DialogResult.Cancel
-    End Sub
-
-    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-        Select Case keyData
-            Case Keys.Escape, Keys.F1 : psbCancel()
-            Case Keys.Enter : psbSelect()
-            Case Else : Return MyBase.ProcessCmdKey(msg, keyData)
-        End Select
-        Return True
-    End Function
-
-    Private Sub dgvList_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvList.CellDoubleClick
-        If e.RowIndex >= 0 Then psbSelect(e.RowIndex)
-    End Sub
-
-    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        psbSelect()
-    End Sub
-
-    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        psbCancel()
+    Protected Overrides Sub subOut(blnOK As Boolean)
+        gblnOutFlag = blnOK
     End Sub
 
 End Class

@@ -5,7 +5,7 @@
 Imports Oracle.DataAccess.Client
 
 Public Class mfrmMASTER_GET
-    Inherits Form
+    Inherits frmList
 
     Public mcnnMate As OracleConnection
     Public mobjCmn As clsCommDB.mclsCommDB
@@ -24,23 +24,17 @@ Public Class mfrmMASTER_GET
     Public mlngOutCD As Long
     Public mstrOutNM As String = ""
 
-    Public WithEvents dgvList As DataGridView = fncGrid()
-    Public WithEvents btnOK As New Button With {.Text = "選択(Enter)"}
-    Public WithEvents btnCancel As New Button With {.Text = "取消(F1)"}
     Private pnlCond As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 32}
     Private lblCond As New Label With {.AutoSize = True, .Margin = New Padding(3, 7, 3, 0)}
     Private txtFrom As New TextBox With {.Width = 80, .TextAlign = HorizontalAlignment.Right}
     Private txtTo As New TextBox With {.Width = 80, .TextAlign = HorizontalAlignment.Right}
 
     Public Sub New()
+        MyBase.New("選択(Enter)")
         Size = New Size(420, 450)
-        StartPosition = FormStartPosition.CenterParent
-        ShowInTaskbar = False
-        MinimizeBox = False
-        Controls.Add(dgvList)
         pnlCond.Controls.AddRange({lblCond, txtFrom, New Label With {.Text = "～", .AutoSize = True, .Margin = New Padding(3, 7, 3, 0)}, txtTo})
-        Controls.Add(pnlCond)
-        subButtons(Me, btnCancel, btnOK)
+        subLayout(dgvList, pnlCond)
+        mctlFilter = {txtFrom, txtTo}
     End Sub
 
     ' Each showing starts without a result and lists the master afresh.
@@ -58,7 +52,7 @@ Public Class mfrmMASTER_GET
         dgvList.Focus()
     End Sub
 
-    Private Sub subList()
+    Public Overrides Sub subList()
         Dim strTbl As String = "TANTO"
         Select Case mintInMaster
             Case 3 : strTbl = "TENPO" : Text = "店舗検索"
@@ -72,52 +66,21 @@ Public Class mfrmMASTER_GET
             strSQL &= " AND CD BETWEEN :CDFROM AND :CDTO"
             objPrm.AddRange({"CDFROM", Val(txtFrom.Text), "CDTO", Val(txtTo.Text)})
         End If
-        subBind(dgvList, fncTable(mcnnMate, strSQL & " ORDER BY CD", objPrm.ToArray), "コード", "名称")
+        subBind(fncTable(mcnnMate, strSQL & " ORDER BY CD", objPrm.ToArray), "コード", "名称")
         dgvList.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
     End Sub
 
     ' Picks row intRow (0-based; none given = the current row) and closes.
-    Public Sub psbSelect(ParamArray intRow() As Integer)
-        If intRow.Length > 0 Then dgvList.CurrentCell = dgvList.Rows(intRow(0)).Cells(0)
-        If dgvList.CurrentRow Is Nothing Then Exit Sub
-        mlngOutCD = CLng(dgvList.CurrentRow.Cells(0).Value)
-        mstrOutNM = dgvList.CurrentRow.Cells(1).Value.ToString
-        mblnOutFlag = True
-        DialogResult = DialogResult.OK
+    Public Overrides Sub psbSelect(ParamArray intRow() As Integer)
+        Dim row As DataGridViewRow = fncRow(intRow)
+        If row Is Nothing Then Exit Sub
+        mlngOutCD = CLng(row.Cells(0).Value)
+        mstrOutNM = row.Cells(1).Value.ToString
+        subClose(True)
     End Sub
 
-    Public Sub psbCancel()
-        mblnOutFlag = False
-        DialogResult = DialogResult.Cancel
-    End Sub
-
-    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
-        Select Case keyData
-            Case Keys.Escape, Keys.F1
-                psbCancel()
-            Case Keys.Enter
-                If ActiveControl Is txtFrom OrElse ActiveControl Is txtTo Then
-                    subList()
-                    dgvList.Focus()
-                Else
-                    psbSelect()
-                End If
-            Case Else
-                Return MyBase.ProcessCmdKey(msg, keyData)
-        End Select
-        Return True
-    End Function
-
-    Private Sub dgvList_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvList.CellDoubleClick
-        If e.RowIndex >= 0 Then psbSelect(e.RowIndex)
-    End Sub
-
-    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
-        psbSelect()
-    End Sub
-
-    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        psbCancel()
+    Protected Overrides Sub subOut(blnOK As Boolean)
+        mblnOutFlag = blnOK
     End Sub
 
 End Class

@@ -1,5 +1,6 @@
 ' Helpers of the dialog stand-ins (frmMASTER_GET, frmDENP_GET, frmSYOHN_SELECT, FrmSyohn_Quick; compiled
-' into each of them): a parameterised command, its rows as a DataTable, the list grid and the button row.
+' into each of them): a parameterised command, its rows as a DataTable, the base form of the dialogs
+' (frmDlg: the button row and its keys) and of the list dialogs (frmList: the list grid).
 Imports Oracle.DataAccess.Client
 
 Friend Module modDlg
@@ -42,36 +43,128 @@ Friend Module modDlg
         Return dtb
     End Function
 
-    ' Read-only whole-row list filling its form.
-    Friend Function fncGrid() As DataGridView
-        Return New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
-            .AllowUserToDeleteRows = False, .AllowUserToResizeRows = False, .RowHeadersVisible = False,
-            .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = False, .StandardTab = True}
-    End Function
+End Module
 
-    ' Shows dtb in dgv with the header texts of its first columns; numbers right-aligned.
-    Friend Sub subBind(dgv As DataGridView, dtb As DataTable, ParamArray strHead() As String)
-        dgv.DataSource = dtb
-        For i As Integer = 0 To Math.Min(strHead.Length, dgv.ColumnCount) - 1
-            dgv.Columns(i).HeaderText = strHead(i)
-            dgv.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
-            If dtb.Rows.Count > 0 AndAlso TypeOf dtb.Rows(0)(i) Is Decimal Then
-                dgv.Columns(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            End If
-        Next
-        dgv.AutoResizeColumns()
-        If dgv.RowCount > 0 Then dgv.CurrentCell = dgv.Rows(0).Cells(0)
+' Base of the dialogs: btnOK / btnCancel in a button row at the bottom (from the right). btnOK does subOK;
+' btnCancel, Esc and F1 cancel; other keys go to fncKey. The dialog's own out flag (subOut) is set together
+' with the DialogResult (subClose).
+Public MustInherit Class frmDlg
+    Inherits Form
+
+    Public WithEvents btnOK As New Button
+    Public WithEvents btnCancel As New Button With {.Text = "取消(F1)"}
+
+    Protected Sub New(strOK As String)
+        btnOK.Text = strOK
+        ShowInTaskbar = False
+        MinimizeBox = False
     End Sub
 
-    ' Button row at the bottom of frm (buttons from the right).
-    Friend Sub subButtons(frm As Form, ParamArray btn() As Button)
+    Protected MustOverride Sub subOut(blnOK As Boolean)
+    Protected MustOverride Sub subOK()
+    ' True when keyData was handled.
+    Protected MustOverride Function fncKey(keyData As Keys) As Boolean
+
+    ' Adds ctl in order (the Fill one first), then the button row.
+    Protected Sub subLayout(ParamArray ctl() As Control)
+        Controls.AddRange(ctl)
         Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .Height = 38, .FlowDirection = FlowDirection.RightToLeft}
-        For Each b As Button In btn
+        For Each b As Button In {btnCancel, btnOK}
             b.Size = New Size(110, 28)
             b.TabStop = False
         Next
-        pnl.Controls.AddRange(btn)
-        frm.Controls.Add(pnl)
+        pnl.Controls.AddRange({btnCancel, btnOK})
+        Controls.Add(pnl)
     End Sub
 
-End Module
+    Protected Sub subClose(blnOK As Boolean)
+        subOut(blnOK)
+        DialogResult = If(blnOK, DialogResult.OK, DialogResult.Cancel)
+    End Sub
+
+    Public Sub psbCancel()
+        subClose(False)
+    End Sub
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+        If keyData = Keys.Escape OrElse keyData = Keys.F1 Then
+            psbCancel()
+        ElseIf Not fncKey(keyData) Then
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End If
+        Return True
+    End Function
+
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        subOK()
+    End Sub
+
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+        psbCancel()
+    End Sub
+
+End Class
+
+' Base of the list dialogs: the read-only whole-row list dgvList filling the form. Enter in one of the
+' filter boxes (mctlFilter) lists again (subList) and moves to the list; Enter elsewhere and btnOK pick
+' (psbSelect); a double-click picks its row (subDblClick).
+Public MustInherit Class frmList
+    Inherits frmDlg
+
+    Public WithEvents dgvList As New DataGridView With {.Dock = DockStyle.Fill, .ReadOnly = True, .AllowUserToAddRows = False,
+        .AllowUserToDeleteRows = False, .AllowUserToResizeRows = False, .RowHeadersVisible = False,
+        .SelectionMode = DataGridViewSelectionMode.FullRowSelect, .MultiSelect = False, .StandardTab = True}
+    Protected mctlFilter() As Control = {}
+
+    Protected Sub New(strOK As String)
+        MyBase.New(strOK)
+        StartPosition = FormStartPosition.CenterParent
+    End Sub
+
+    Public MustOverride Sub subList()
+    Public MustOverride Sub psbSelect(ParamArray intRow() As Integer)
+
+    ' Shows dtb in the list with the header texts of its first columns; numbers right-aligned.
+    Protected Sub subBind(dtb As DataTable, ParamArray strHead() As String)
+        dgvList.DataSource = dtb
+        For i As Integer = 0 To Math.Min(strHead.Length, dgvList.ColumnCount) - 1
+            dgvList.Columns(i).HeaderText = strHead(i)
+            dgvList.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
+            If dtb.Rows.Count > 0 AndAlso TypeOf dtb.Rows(0)(i) Is Decimal Then
+                dgvList.Columns(i).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+            End If
+        Next
+        dgvList.AutoResizeColumns()
+        If dgvList.RowCount > 0 Then dgvList.CurrentCell = dgvList.Rows(0).Cells(0)
+    End Sub
+
+    ' Makes row intRow(0) current when given; the current row (Nothing when none).
+    Protected Function fncRow(intRow() As Integer) As DataGridViewRow
+        If intRow.Length > 0 Then dgvList.CurrentCell = dgvList.Rows(intRow(0)).Cells(0)
+        Return dgvList.CurrentRow
+    End Function
+
+    Protected Overrides Sub subOK()
+        psbSelect()
+    End Sub
+
+    Protected Overrides Function fncKey(keyData As Keys) As Boolean
+        If keyData <> Keys.Enter Then Return False
+        If Array.IndexOf(mctlFilter, ActiveControl) >= 0 Then
+            subList()
+            dgvList.Focus()
+        Else
+            psbSelect()
+        End If
+        Return True
+    End Function
+
+    Protected Overridable Sub subDblClick(intRow As Integer)
+        psbSelect(intRow)
+    End Sub
+
+    Private Sub dgvList_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvList.CellDoubleClick
+        If e.RowIndex >= 0 Then subDblClick(e.RowIndex)
+    End Sub
+
+End Class

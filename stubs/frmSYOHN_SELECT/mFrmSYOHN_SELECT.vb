@@ -5,7 +5,7 @@
 ' Enter / F12 / double-click takes the selected rows (in list order), Esc / F1 cancels; with several
 ' rows Space / Shift+Up,Down / Ctrl+Up,Down mark rows (see subMultiKey).
 Public Class mFrmSYOHN_SELECT
-    Inherits Form
+    Inherits frmList
 
     Public Structure OUTData
         Public lngCD As Long
@@ -28,23 +28,17 @@ Public Class mFrmSYOHN_SELECT
     Public mblnOutFlag As Boolean
     Public mudtOutSYOHN() As OUTData = {}
 
-    Public WithEvents dgvList As DataGridView = fncGrid()
     Public WithEvents txtKey As New TextBox With {.Width = 200}
     Public WithEvents chkSiire As New CheckBox With {.AutoSize = True, .TabStop = False}
-    Public WithEvents btnOK As New Button With {.Text = "確定(F12)"}
-    Public WithEvents btnCancel As New Button With {.Text = "取消(F1)"}
 
     Public Sub New()
+        MyBase.New("確定(F12)")
         Text = "商品検索"
         Size = New Size(760, 480)
-        StartPosition = FormStartPosition.CenterParent
-        ShowInTaskbar = False
-        MinimizeBox = False
-        Controls.Add(dgvList)
         Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 32}
         pnl.Controls.AddRange({New Label With {.Text = "商品名・品番・コード", .AutoSize = True, .Margin = New Padding(3, 7, 3, 0)}, txtKey, chkSiire})
-        Controls.Add(pnl)
-        subButtons(Me, btnCancel, btnOK)
+        subLayout(dgvList, pnl)
+        mctlFilter = {txtKey}
     End Sub
 
     Protected Overrides Sub OnVisibleChanged(e As EventArgs)
@@ -60,7 +54,7 @@ Public Class mFrmSYOHN_SELECT
         txtKey.Focus()
     End Sub
 
-    Public Sub subList()
+    Public Overrides Sub subList()
         Dim strSQL As String = "SELECT CD, NM, HINBAN, SIIRE, IRISUU, DKIN, UKIN" & If(mblnTaxMode, ", DKINS, UKINS", "") &
             " FROM SYOHN WHERE KAISYA = :KAISYA AND TENPO = :TENPO AND DELDATE = 0"
         Dim objPrm As New List(Of Object) From {"KAISYA", mintInKaisya, "TENPO", If(mintSyohnTenpoLock = 1, 0, mintInTENPO)}
@@ -72,13 +66,13 @@ Public Class mFrmSYOHN_SELECT
             strSQL &= " AND (UPPER(NM) LIKE :KEY OR UPPER(HINBAN) LIKE :KEY OR CD || '' LIKE :KEY)"
             objPrm.AddRange({"KEY", "%" & txtKey.Text.Trim.ToUpper & "%"})
         End If
-        subBind(dgvList, fncTable(CommDB.mcnnMate, strSQL & " ORDER BY CD", objPrm.ToArray),
+        subBind(fncTable(CommDB.mcnnMate, strSQL & " ORDER BY CD", objPrm.ToArray),
                 "コード", "商品名", "品番", "仕入先", "入数", "原単価", "売単価", "原単価(税込)", "売単価(税込)")
         dgvList.Columns(1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
     End Sub
 
     ' Takes rows intRow (0-based; none given = the selected rows, else the current row) and closes.
-    Public Sub psbSelect(ParamArray intRow() As Integer)
+    Public Overrides Sub psbSelect(ParamArray intRow() As Integer)
         Dim lst As New List(Of Integer)(intRow)
         If lst.Count = 0 Then
             For Each r As DataGridViewRow In dgvList.SelectedRows
@@ -94,36 +88,26 @@ Public Class mFrmSYOHN_SELECT
             mudtOutSYOHN(i).lngCD = CLng(dgvList.Rows(lst(i)).Cells(0).Value)
             mudtOutSYOHN(i).strNM = dgvList.Rows(lst(i)).Cells(1).Value.ToString
         Next
-        mblnOutFlag = True
-        DialogResult = DialogResult.OK
+        subClose(True)
     End Sub
 
-    Public Sub psbCancel()
-        mblnOutFlag = False
-        DialogResult = DialogResult.Cancel
+    Protected Overrides Sub subOut(blnOK As Boolean)
+        mblnOutFlag = blnOK
     End Sub
 
-    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+    ' Enter is the list's (frmList.fncKey).
+    Protected Overrides Function fncKey(keyData As Keys) As Boolean
         Select Case keyData
-            Case Keys.Escape, Keys.F1
-                psbCancel()
             Case Keys.F12
                 psbSelect()
-            Case Keys.Enter
-                If ActiveControl Is txtKey Then
-                    subList()
-                    dgvList.Focus()
-                Else
-                    psbSelect()
-                End If
             Case Keys.Down
-                If ActiveControl IsNot txtKey Then Return MyBase.ProcessCmdKey(msg, keyData)
+                If ActiveControl IsNot txtKey Then Return False
                 dgvList.Focus()
             Case Keys.Space, Keys.Shift Or Keys.Down, Keys.Shift Or Keys.Up, Keys.Control Or Keys.Down, Keys.Control Or Keys.Up
-                If ActiveControl IsNot dgvList OrElse Not mblnMultiSelect OrElse dgvList.CurrentRow Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+                If ActiveControl IsNot dgvList OrElse Not mblnMultiSelect OrElse dgvList.CurrentRow Is Nothing Then Return False
                 subMultiKey(keyData)
             Case Else
-                Return MyBase.ProcessCmdKey(msg, keyData)
+                Return MyBase.fncKey(keyData)
         End Select
         Return True
     End Function
@@ -151,16 +135,9 @@ Public Class mFrmSYOHN_SELECT
         If Visible Then subList()
     End Sub
 
-    Private Sub dgvList_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvList.CellDoubleClick
-        If e.RowIndex >= 0 Then psbSelect()
-    End Sub
-
-    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+    ' A double-click takes the selected rows.
+    Protected Overrides Sub subDblClick(intRow As Integer)
         psbSelect()
-    End Sub
-
-    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        psbCancel()
     End Sub
 
 End Class
