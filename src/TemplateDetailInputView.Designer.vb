@@ -522,7 +522,7 @@ Partial Public Class TemplateDetailInputView
         Me.UKEI.ShowSpinButton = CType(1, GrapeCity.Win.MultiRow.CellButtonVisibility)
         Me.UKEI.Size = New System.Drawing.Size(95, 23)
         CellStyle10.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        CellStyle10.Format = "0000/00/00"
+        CellStyle10.Format = "#,##0"
         CellStyle10.TextAlign = GrapeCity.Win.MultiRow.MultiRowContentAlignment.MiddleRight
         Me.UKEI.Style = CellStyle10
         Me.UKEI.TabIndex = 14

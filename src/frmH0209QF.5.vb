@@ -69,9 +69,6 @@ Partial Public Class frmH0209QF
         ' same order as the table rows.
         lblTenpoNM.Text = gdtbTENPO.Rows(cboTenpo.SelectedIndex).Item("NM").ToString
 
-        '//ドロップダウンリストのサイズを大きくする
-        cboTenpo.Width = cboTenpo.Width - lblTenpoNM.Width
-
 
         txtSiire.Focus()
 
@@ -195,9 +192,6 @@ Partial Public Class frmH0209QF
         txtTanto.Text = gdtbTANTO.Rows(cboTanto.SelectedIndex).Item("CD").ToString
         ' Same ordering rule applies to gdtbTANTO and cboTanto.
         lblTantoNM.Text = gdtbTANTO.Rows(cboTanto.SelectedIndex).Item("NM").ToString
-
-        '//ドロップダウンリストのサイズを大きくする
-        cboTanto.Width = cboTanto.Width - lblTantoNM.Width
 
     End Sub
 #End Region
@@ -623,7 +617,8 @@ Partial Public Class frmH0209QF
                             ' editor, because that cell is open for editing.
                             If Row = 0 Then
                                 _e = New CellValidatingEventArgs(intRow, 0, "JAN", udtOUTData.lngCD)
-                                fncCheckSet_MrsValue(mrsMeisai, _e) '入力許可のチェック
+                                ' A refused code leaves the cell as it was, and the other picks are not taken.
+                                If fncCheckSet_MrsValue(mrsMeisai, _e) <> 0 Then Exit Sub '入力許可のチェック
                                 DirectCast(sender, System.Windows.Forms.NumericUpDown).Value = udtOUTData.lngCD
                                 gudtMeisai(intRow + 1).intKIKAKCD4 = 1
                                 subDisp_MeisaiArray(intRow)
@@ -635,7 +630,8 @@ Partial Public Class frmH0209QF
                                     Exit For
                                 End If
                                 _e = New CellValidatingEventArgs(_Row, 0, "JAN", udtOUTData.lngCD)
-                                fncCheckSet_MrsValue(mrsMeisai, _e) '入力許可のチェック
+                                ' A refused code takes no row.
+                                If fncCheckSet_MrsValue(mrsMeisai, _e) <> 0 Then Continue For '入力許可のチェック
                                 mrsMeisai.Rows(_Row).Cells("JAN").Value = udtOUTData.lngCD
                                 gudtMeisai(_Row + 1).intKIKAKCD4 = 1
                                 subDisp_MeisaiArray(_Row)

@@ -41,7 +41,8 @@ Partial Public Class frmH0209QF
                             ' through the same validation as a typed code.
                             ltmp = CType(mrsMeisai.CurrentRow, Section).Index
                             Dim e2 As New CellValidatingEventArgs(ltmp, 0, "JAN", udt.lngCD)
-                            fncCheckSet_MrsValue(mrsMeisai, e2)
+                            ' A refused code leaves the cell as it was, and the other picks are not taken.
+                            If fncCheckSet_MrsValue(mrsMeisai, e2) <> 0 Then Exit Sub
                             CType(sender, NumericUpDownEditingControl).Value = udt.lngCD
 
                             gudtMeisai(ltmp + 1).intKIKAKCD4 = 1
@@ -55,7 +56,8 @@ Partial Public Class frmH0209QF
                             End If
 
                             Dim e2 As New CellValidatingEventArgs(ltmp, 0, "JAN", udt.lngCD)
-                            fncCheckSet_MrsValue(mrsMeisai, e2)
+                            ' A refused code takes no row.
+                            If fncCheckSet_MrsValue(mrsMeisai, e2) <> 0 Then Continue For
                             CType(mrsMeisai.Rows(ltmp), Section).Cells("JAN").Value = udt.lngCD
 
                             gudtMeisai(ltmp + 1).intKIKAKCD4 = 1
@@ -274,7 +276,8 @@ Partial Public Class frmH0209QF
                 If strval <> "" Then
                     strMSG = fncCell_HINBAN(lngRow, strval)
                     If strMSG <> "" Then
-                        If mblnChk_Cancel = False Then
+                        ' As for a code, the supplier question has already been asked.
+                        If mblnChk_Cancel = False AndAlso strMSG <> gstrMsg仕入先不一致 Then
                             MessageBox.Show(strMSG, _
                                                     "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         End If
@@ -446,8 +449,7 @@ Partial Public Class frmH0209QF
         dt = GetHinban(strHINBAN, txtTenpo.Text)
 
         If dt.Rows.Count = 1 Then
-            fncCell_JAN(intMRow, dt.Rows(0).Item("JAN"))
-            Return ""
+            Return fncCell_JAN(intMRow, dt.Rows(0).Item("JAN"))
 
         ElseIf dt.Rows.Count > 1 Then
             If mblnChk_Cancel = False Then
@@ -457,7 +459,7 @@ Partial Public Class frmH0209QF
 
                 ' A code of 0 or less means nothing was chosen.
                 If w.glngOutJan > 0 Then
-                    fncCell_JAN(intMRow, w.glngOutJan)
+                    strMsg = fncCell_JAN(intMRow, w.glngOutJan)
                 Else
                     strMsg = "選択なし"
                 End If

@@ -101,7 +101,7 @@ Public Class NumericUpDownCell
     Public Property ShowSpinButton As CellButtonVisibility
     Public Property ShowSpinButtonInEditState As Boolean = True
 
-    ' 検証・EditedFormattedValue 用は区切りなし（"1500"）、表示は ThousandsSeparator に従う
+    ' 検証・EditedFormattedValue 用は区切りなし（"1500"）、表示は Style.Format（あれば）か ThousandsSeparator に従う
     Private Function Fmt(d As Decimal, sep As Boolean) As String
         Return d.ToString(If(sep, "N", "F") & DecimalPlaces)
     End Function
@@ -110,6 +110,7 @@ Public Class NumericUpDownCell
         Return MyBase.FormattedValue()
     End Function
     Friend Overrides Function DisplayText() As String
+        If IsNumeric(Value) AndAlso Style.Format <> "" Then Return CDec(Value).ToString(Style.Format)
         If IsNumeric(Value) Then Return Fmt(CDec(Value), ThousandsSeparator)
         Return MyBase.DisplayText()
     End Function

@@ -31,6 +31,7 @@ Public Class ProductLineTests
                  Assert.Equal("KOSU", g.CurrentCell.Name)
                  TypeCell(g, "5")
                  Assert.Equal({"5", "500", "50", "550"}, {frm.lblTkosu.Text, frm.lblTDkei.Text, frm.lblTax.Text, frm.lblGoukei.Text})
+                 Assert.Equal("750", Run(g(0, "UKEI"), "DisplayText"))
              End Sub)
     End Sub
 
@@ -54,6 +55,15 @@ Public Class ProductLineTests
                  GridKey(g, Keys.Enter)
                  Assert.Equal("醤油せんべい", g(0, "JAN_NM").Value)
                  Assert.Equal("JAN_NM", g.CurrentCell.Name)
+
+                 ' the same product by its 品番, refused: no line and no second message
+                 ClickCell(g, 1, "KUBN")
+                 Product(g, "0")
+                 Answer(Reply(DialogResult.No))
+                 TypeCell(g, "SB-200")
+                 Assert.Equal(gstrMsg仕入先不一致, Messages.Last)
+                 Assert.Equal("HINBAN", g.CurrentCell.Name)
+                 Assert.Equal({0L, 2L}, {gudtMeisai(2).lngJAN, CLng(g.RowCount)})
              End Sub)
     End Sub
 
@@ -107,6 +117,25 @@ Public Class ProductLineTests
                  ClickCell(g, 3, "JAN", True)
                  Assert.Equal("ハンドソープ", g(3, "JAN_NM").Value)
                  Assert.Equal(5, g.RowCount)
+
+                 ' all suppliers listed; a pick of another supplier's product refused first or later takes no row
+                 ClickCell(g, 4, "KUBN")
+                 TypeCell(g, "1")
+                 Dim allPicks = Function(rows As Integer()) New Action(Of Form)(Sub(f)
+                                                                                   With CType(f, frmSYOHN_SELECT.mFrmSYOHN_SELECT)
+                                                                                       .chkSiire.Checked = False
+                                                                                       .psbSelect(rows)
+                                                                                   End With
+                                                                               End Sub)
+                 Answer(allPicks({1, 0}), Reply(DialogResult.No))
+                 GridKey(g, Keys.Home)
+                 Assert.Equal("JAN", g.CurrentCell.Name)
+                 Assert.Equal(5, g.RowCount)
+                 Answer(allPicks({0, 1}), Reply(DialogResult.No))
+                 GridKey(g, Keys.Home)
+                 Assert.Equal("りんごジュース", g(4, "JAN_NM").Value)
+                 Assert.Equal({0L, 0L}, {CLng(gudtMeisai(6).intKIKAKCD4), CLng(g(5, "JAN").Value)})
+                 Assert.Equal(6, g.RowCount)
              End Sub)
     End Sub
 

@@ -123,11 +123,18 @@ Public Class SlipTests
                  Assert.Equal({"2", "駅前店", "1001", "東京食品", "", "2", "佐藤"},
                               {frm.txtTenpo.Text, frm.lblTenpoNM.Text, frm.txtSiire.Text, frm.lblSiireNM.Text, frm.lblSOUGAKU.Text, frm.txtTanto.Text, frm.lblTantoNM.Text})
 
-                 frm.cboTenpo.SelectedIndex = 0 : Run(frm, "cboTenpo_SelectionChangeCommitted", frm.cboTenpo, EventArgs.Empty)
-                 frm.cboSiire.SelectedIndex = 1 : Run(frm, "cboSiire_SelectionChangeCommitted", frm.cboSiire, EventArgs.Empty)
-                 frm.cboTanto.SelectedIndex = 0 : Run(frm, "cboTanto_SelectionChangeCommitted", frm.cboTanto, EventArgs.Empty)
+                 ' a pick in an opened list, which widens the combo while it is open
+                 Dim combos = {frm.cboTenpo, frm.cboSiire, frm.cboTanto}
+                 Dim widths = combos.Select(Function(c) c.Width).ToArray
+                 For Each c In combos
+                     Run(frm, c.Name & "_DropDown", c, EventArgs.Empty)
+                     c.SelectedIndex = If(c Is frm.cboSiire, 1, 0)
+                     Run(frm, c.Name & "_SelectionChangeCommitted", c, EventArgs.Empty)
+                     Run(frm, c.Name & "_DropDownClosed", c, EventArgs.Empty)
+                 Next
                  Assert.Equal({"1", "本店", "1002", "大阪商事", "内税", "1", "山田"},
                               {frm.txtTenpo.Text, frm.lblTenpoNM.Text, frm.txtSiire.Text, frm.lblSiireNM.Text, frm.lblSOUGAKU.Text, frm.txtTanto.Text, frm.lblTantoNM.Text})
+                 Assert.Equal(widths, combos.Select(Function(c) c.Width))
 
                  Answer(Sub(f)
                             f.Controls.OfType(Of MonthCalendar).First.SetDate(#12/15/2026#)
