@@ -101,12 +101,13 @@ Public Class frm発注履歴
         strERRMSG = ""
         If gobjTenpo.pfcSQL_DataTable_EXEC(strSQL, dtbTable) = False Then
             strERRMSG = "データの検索に失敗しました"
+            DataGridView1.DataSource = Nothing
         Else
-            ' The grid is only rebound when rows come back, so after a failed or empty search the
-            ' previous result stays on screen.
+            ' An empty result empties the grid too, so no earlier search's rows stay on screen.
             If dtbTable.Rows.Count > 0 Then
                 DataGridView1.DataSource = dtbTable
             Else
+                DataGridView1.DataSource = dtbTable
                 strERRMSG = "該当条件のデータは在りません"
             End If
         End If
@@ -292,6 +293,7 @@ Public Class frm発注履歴
                 End If
             End If
         End With
+        mfrmMASTER_GET.Dispose()
 
         Return lngItemRet
 

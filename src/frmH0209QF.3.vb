@@ -254,6 +254,7 @@ Partial Public Class frmH0209QF
                 ' Uses the supplier text as typed, even when it is empty.
                 Dim frm発注履歴 As New frm発注履歴(Me.txtSiire.Text, Me.lblSiireNM.Text)
                 frm発注履歴.ShowDialog()
+                frm発注履歴.Dispose()
                 Me.Refresh()
 
             Case 6

@@ -296,7 +296,7 @@ Partial Public Class frmH0209QF
                     str = strCopy
                     dot = strCopy.IndexOf("."c)
                     If dot >= 0 Then
-                        str = strCopy.Substring(0, strCopy.Length - dot)
+                        str = strCopy.Substring(0, dot)
                     End If
                     str = str.Replace(",", "")
                     If Len(str) > cellTemplate.Maximum.ToString.Length Then
@@ -365,6 +365,7 @@ Partial Public Class frmH0209QF
             '枚数指定のダイアログを表示
             If frmPRT.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
                 ' Cancelling the dialog ends quietly, with no message.
+                frmPRT.Dispose()
                 Return ""
             End If
 
