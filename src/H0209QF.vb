@@ -104,10 +104,8 @@ Public Class frm発注履歴
             DataGridView1.DataSource = Nothing
         Else
             ' An empty result empties the grid too, so no earlier search's rows stay on screen.
-            If dtbTable.Rows.Count > 0 Then
-                DataGridView1.DataSource = dtbTable
-            Else
-                DataGridView1.DataSource = dtbTable
+            DataGridView1.DataSource = dtbTable
+            If dtbTable.Rows.Count = 0 Then
                 strERRMSG = "該当条件のデータは在りません"
             End If
         End If
