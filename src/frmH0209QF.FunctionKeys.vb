@@ -9,8 +9,6 @@ Imports System.Xml.Serialization
 Imports Oracle.DataAccess.Client
 Imports H0209QF.modH0209QF
 Imports H0209QF.modH0209MF_Get
-Imports H0209QF.frmH0209QF_Sub2
-Imports H0209QF.frmH0209QF_FileAccess
 
 
 Partial Public Class frmH0209QF

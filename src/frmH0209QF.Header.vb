@@ -323,8 +323,6 @@ Partial Public Class frmH0209QF
     Private Function fncGetSiireInfo(ByVal intSiire As Integer) As Boolean
 
         Dim blnRet As Boolean = False
-        Dim tmpSql As String = ""
-        Dim tmpWKN As String = ""
 
         ' ReDim drops the previous supplier record; company and code are the lookup key.
         ReDim gobjSiire.mudtSIIRE(0)

@@ -36,7 +36,6 @@ Partial Public Class frmH0209QF
         Dim strKEY As String = ""
         Dim strKEY_PRE As String = ""
         Dim strMsg As String = ""
-        Dim blnERR As Boolean = False
 
         '最新のHACYUデータの取得SELECT文の編集
         strSQL = " SELECT "
@@ -350,7 +349,6 @@ Partial Public Class frmH0209QF
     Private Function PreviewReport() As String
         ' Returns "" when printing runs or the user cancels. Otherwise it returns the message to
         ' show.
-        Dim msg As String = ""
         Dim sql As String = MakeNowSQL()
         Dim dt As New DataTable
 
@@ -373,8 +371,7 @@ Partial Public Class frmH0209QF
 
             frmPRT.Dispose()
         Else
-            msg = "印刷する伝票はありません"
-            Return msg
+            Return "印刷する伝票はありません"
         End If
 
         'メニューからの印刷 OrderSlipNumberに0が入っているので印刷なし

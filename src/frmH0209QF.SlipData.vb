@@ -46,7 +46,6 @@ Partial Public Class frmH0209QF
         Dim index As Integer
         Dim MRow As Integer
         Dim blnFindFlag As Boolean  '   検索結果　True：あり
-        Dim strWork As String = ""
 
         'Gridに行をセット
         mrsMeisai.RowCount = intReadMax + 1
@@ -117,7 +116,6 @@ Partial Public Class frmH0209QF
         Dim decTOkin As Decimal         'グリッド金額の合計（税込）
         Dim decTTkin As Decimal         'グリッド個数の合計
         Dim decTAX As Decimal           '消費税
-        Dim intCntFlag As Integer
         Dim index As Integer
         Dim intNdate As Integer
         Dim DecWork As Decimal
@@ -127,7 +125,6 @@ Partial Public Class frmH0209QF
         decTOkin = 0
         decTTkin = 0
         'ｸﾞﾘｯﾄﾞの計算
-        intCntFlag = 0
         ' The grid has one row more than the data, so the last row is skipped. Grid row r maps to
         ' gudtMeisai(r + 1).
         For index = 0 To mrsMeisai.RowCount - 2
@@ -188,10 +185,8 @@ Partial Public Class frmH0209QF
 
         Dim index As Integer
         Dim MRow As Integer
-        Dim Line As Integer
 
         fncMake発注Data = 0
-        Line = 0
         MRow = 0
 
         With gobjHACY

@@ -1,4 +1,3 @@
-Imports System.Data.OracleClient
 Imports System.Math
 Imports clsCommDB
 Imports clsSYOHN
@@ -12,13 +11,9 @@ Imports clsTANTO
 Imports clsTENPO
 Imports clsSIIRE
 Imports clsBUMON
-Imports clsTAXMF
 Imports clsSYSTM
-Imports clsBSYOHN
 Imports frmMASTER_GET
-Imports cls共通処理
 Imports frmDENP_GET
-Imports clsSNAME
 Imports FrmPassWard
 Imports System.Xml.Serialization
 Imports FrmSyohn_Quick

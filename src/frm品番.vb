@@ -95,8 +95,6 @@ Public Class frm品番
     ''' </summary>
     Private Sub btnSelect_Click(sender As Object, e As EventArgs) Handles btnSelect.Click
 
-        Dim lngWRK As Long = 0
-
         If DataGridView1.SelectedRows.Count > 0 Then
             ' Reads the column named "JAN", so renaming that column breaks this. With no row
             ' selected the dialog stays open.
