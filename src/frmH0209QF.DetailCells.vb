@@ -31,7 +31,7 @@ Partial Public Class frmH0209QF
                 If frmS.mblnOutFlag = True Then
                     Dim udt As frmSYOHN_SELECT.mFrmSYOHN_SELECT.OUTData
                     Dim i As Integer
-                    Dim ltmp As Integer
+                    Dim intRow As Integer
 
                     For i = 0 To frmS.mudtOutSYOHN.Length - 1
                         udt = frmS.mudtOutSYOHN(i)
@@ -39,29 +39,29 @@ Partial Public Class frmH0209QF
                         If i = 0 Then
                             ' The first selected product goes into the current row and goes
                             ' through the same validation as a typed code.
-                            ltmp = CType(mrsMeisai.CurrentRow, Section).Index
-                            Dim e2 As New CellValidatingEventArgs(ltmp, 0, "JAN", udt.lngCD)
+                            intRow = mrsMeisai.CurrentRow.Index
+                            Dim e2 As New CellValidatingEventArgs(intRow, 0, "JAN", udt.lngCD)
                             ' A refused code leaves the cell as it was, and the other picks are not taken.
                             If fncCheckSet_MrsValue(mrsMeisai, e2) <> 0 Then Exit Sub
                             CType(sender, NumericUpDownEditingControl).Value = udt.lngCD
 
-                            gudtMeisai(ltmp + 1).intKIKAKCD4 = 1
-                            subDisp_MeisaiArray(ltmp)
+                            gudtMeisai(intRow + 1).intKIKAKCD4 = 1
+                            subDisp_MeisaiArray(intRow)
                         Else
                             ' Later selections are appended at the last row and stop at
                             ' gintMaxGYO. Each accepted code grows the grid by one row.
-                            ltmp = mrsMeisai.Rows.GetLastRow(GrapeCity.Win.MultiRow.MultiRowElementStates.None)
-                            If ltmp >= gintMaxGYO Then
+                            intRow = mrsMeisai.Rows.GetLastRow(GrapeCity.Win.MultiRow.MultiRowElementStates.None)
+                            If intRow >= gintMaxGYO Then
                                 Exit For
                             End If
 
-                            Dim e2 As New CellValidatingEventArgs(ltmp, 0, "JAN", udt.lngCD)
+                            Dim e2 As New CellValidatingEventArgs(intRow, 0, "JAN", udt.lngCD)
                             ' A refused code takes no row.
                             If fncCheckSet_MrsValue(mrsMeisai, e2) <> 0 Then Continue For
-                            CType(mrsMeisai.Rows(ltmp), Section).Cells("JAN").Value = udt.lngCD
+                            mrsMeisai.Rows(intRow).Cells("JAN").Value = udt.lngCD
 
-                            gudtMeisai(ltmp + 1).intKIKAKCD4 = 1
-                            subDisp_MeisaiArray(ltmp)
+                            gudtMeisai(intRow + 1).intKIKAKCD4 = 1
+                            subDisp_MeisaiArray(intRow)
                         End If
                     Next
 
@@ -90,7 +90,7 @@ Partial Public Class frmH0209QF
          ByVal e As GrapeCity.Win.MultiRow.CellValidatingEventArgs) Handles mrsMeisai.CellValidating
 
         Dim lngRow As Integer
-        lngRow = CType(mrsMeisai.CurrentRow, Section).Index
+        lngRow = mrsMeisai.CurrentRow.Index
 
         Select Case fncCheckSet_MrsValue(sender, e)
             Case 0
@@ -113,7 +113,7 @@ Partial Public Class frmH0209QF
     ''' </summary>
     Private Function fncCheckSet_MrsValue(ByVal sender As Object, ByVal e As GrapeCity.Win.MultiRow.CellValidatingEventArgs) As Integer
         Dim lngRow As Integer
-        lngRow = CType(e, GrapeCity.Win.MultiRow.CellCancelEventArgs).RowIndex
+        lngRow = e.RowIndex
         Dim strval As String
 
 
@@ -132,7 +132,7 @@ Partial Public Class frmH0209QF
 
         Dim lngCol As Integer
         Dim lngCD As Integer
-        Select Case CType(e, GrapeCity.Win.MultiRow.CellCancelEventArgs).CellName
+        Select Case e.CellName
             Case "KUBN"
                 lngCol = CInt(Val(strval))
                 If gudtMeisai(lngRow + 1).intKIKAKCD4 <> lngCol Then
@@ -259,9 +259,9 @@ Partial Public Class frmH0209QF
                 Else
                     ' Once a valid product is set, an orange row turns green-yellow and its
                     ' intMGYO goes back to 0.
-                    If CType(mrsMeisai.Rows(lngRow), Section).Cells(0).Style.BackColor = Color.Orange Then
+                    If mrsMeisai.Rows(lngRow).Cells(0).Style.BackColor = Color.Orange Then
                         '黄色に色変える
-                        ChageRowColor(lngRow, Color.GreenYellow)
+                        ChangeRowColor(lngRow, Color.GreenYellow)
                         gudtMeisai(lngRow + 1).intMGYO = 0
                     End If
 
@@ -453,18 +453,18 @@ Partial Public Class frmH0209QF
 
         ElseIf dt.Rows.Count > 1 Then
             If mblnChk_Cancel = False Then
-                Dim w As New frm品番(dt)
-                w.ShowDialog()
+                Dim frm As New frm品番(dt)
+                frm.ShowDialog()
                 Me.Refresh()
 
                 ' A code of 0 or less means nothing was chosen.
-                If w.glngOutJan > 0 Then
-                    strMsg = fncCell_JAN(intMRow, w.glngOutJan)
+                If frm.glngOutJan > 0 Then
+                    strMsg = fncCell_JAN(intMRow, frm.glngOutJan)
                 Else
                     strMsg = "選択なし"
                 End If
-                w.Dispose()
-                w = Nothing
+                frm.Dispose()
+                frm = Nothing
             End If
             Return strMsg
         Else

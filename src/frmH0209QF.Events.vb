@@ -580,9 +580,9 @@ Partial Public Class frmH0209QF
             Case Keys.Up, Keys.Down, Keys.Add, Keys.Oemplus
             Case Keys.Home
                 If mrsMeisai.CurrentCell.Name = "JAN" Then
-                    Dim _mFrmSYOHN_SELECT As New frmSYOHN_SELECT.mFrmSYOHN_SELECT
+                    Dim frmS As New frmSYOHN_SELECT.mFrmSYOHN_SELECT
 
-                    With _mFrmSYOHN_SELECT
+                    With frmS
                         .CommDB = gobjCommDB
                         .mintInKaisya = gintIni会社
                         .mintInTENPO = fncCheck_CInt(txtTenpo.Text)
@@ -600,41 +600,41 @@ Partial Public Class frmH0209QF
                         .mblnMultiSelect = True
                     End With
 
-                    _mFrmSYOHN_SELECT.ShowDialog()
+                    frmS.ShowDialog()
                     Me.Refresh()
 
                     ' Nothing happens unless the dialog reports a selection.
-                    If _mFrmSYOHN_SELECT.mblnOutFlag = True Then
+                    If frmS.mblnOutFlag = True Then
 
                         '//複数選択時対応 20200713
-                        Dim Row As Integer
+                        Dim i As Integer
                         Dim udtOUTData As frmSYOHN_SELECT.mFrmSYOHN_SELECT.OUTData
-                        Dim _e As CellValidatingEventArgs
+                        Dim e2 As CellValidatingEventArgs
 
-                        For Row = 0 To _mFrmSYOHN_SELECT.mudtOutSYOHN.Length - 1 Step 1
-                            udtOUTData = _mFrmSYOHN_SELECT.mudtOutSYOHN(Row)
+                        For i = 0 To frmS.mudtOutSYOHN.Length - 1 Step 1
+                            udtOUTData = frmS.mudtOutSYOHN(i)
                             ' The first product goes into the row being edited, through the live
                             ' editor, because that cell is open for editing.
-                            If Row = 0 Then
-                                _e = New CellValidatingEventArgs(intRow, 0, "JAN", udtOUTData.lngCD)
+                            If i = 0 Then
+                                e2 = New CellValidatingEventArgs(intRow, 0, "JAN", udtOUTData.lngCD)
                                 ' A refused code leaves the cell as it was, and the other picks are not taken.
-                                If fncCheckSet_MrsValue(mrsMeisai, _e) <> 0 Then Exit Sub '入力許可のチェック
+                                If fncCheckSet_MrsValue(mrsMeisai, e2) <> 0 Then Exit Sub '入力許可のチェック
                                 DirectCast(sender, System.Windows.Forms.NumericUpDown).Value = udtOUTData.lngCD
                                 gudtMeisai(intRow + 1).intKIKAKCD4 = 1
                                 subDisp_MeisaiArray(intRow)
                             Else
                                 ' Each further product goes to the row returned by GetLastRow, and
                                 ' filling stops once that row index reaches gintMaxGYO.
-                                Dim _Row = mrsMeisai.Rows.GetLastRow(MultiRowElementStates.None)
-                                If _Row >= gintMaxGYO Then
+                                Dim intLastRow = mrsMeisai.Rows.GetLastRow(MultiRowElementStates.None)
+                                If intLastRow >= gintMaxGYO Then
                                     Exit For
                                 End If
-                                _e = New CellValidatingEventArgs(_Row, 0, "JAN", udtOUTData.lngCD)
+                                e2 = New CellValidatingEventArgs(intLastRow, 0, "JAN", udtOUTData.lngCD)
                                 ' A refused code takes no row.
-                                If fncCheckSet_MrsValue(mrsMeisai, _e) <> 0 Then Continue For '入力許可のチェック
-                                mrsMeisai.Rows(_Row).Cells("JAN").Value = udtOUTData.lngCD
-                                gudtMeisai(_Row + 1).intKIKAKCD4 = 1
-                                subDisp_MeisaiArray(_Row)
+                                If fncCheckSet_MrsValue(mrsMeisai, e2) <> 0 Then Continue For '入力許可のチェック
+                                mrsMeisai.Rows(intLastRow).Cells("JAN").Value = udtOUTData.lngCD
+                                gudtMeisai(intLastRow + 1).intKIKAKCD4 = 1
+                                subDisp_MeisaiArray(intLastRow)
                             End If
                         Next
                         ' Marks the key as handled so the editor does no further Home processing

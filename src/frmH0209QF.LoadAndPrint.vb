@@ -306,7 +306,7 @@ Partial Public Class frmH0209QF
 
     End Sub
 
-    Private Sub ChageRowColor(intMRow As Integer, color As Color)
+    Private Sub ChangeRowColor(intMRow As Integer, color As Color)
 
         '次の行番号リストに該当するセルの色を変更します
         Dim cell As GrapeCity.Win.MultiRow.Cell
@@ -382,14 +382,14 @@ Partial Public Class frmH0209QF
         '印刷に使うリストを作成する
         Dim DataList As New List(Of OrderSlipDetail)
 
-        Dim tenp As New OrderSlipDetail
+        Dim detail As OrderSlipDetail
         Dim tempText As String
 
         For Each row As DataRow In dt.Rows
 
-            tenp = New OrderSlipDetail
+            detail = New OrderSlipDetail
 
-            With tenp
+            With detail
                 .SDate = CInt(row("S_DATE"))
                 .Tenpo = CInt(row("TENPO"))
                 .Siire = CInt(row("SIIRE"))
@@ -437,7 +437,7 @@ Partial Public Class frmH0209QF
                 .KyakuName = fncGetNM_MyTable(gdtbSIIRE, row("SIIRE"))
 
             End With
-            DataList.Add(tenp)
+            DataList.Add(detail)
         Next
 
         ' CreateReports can return no reports even when rows exist.

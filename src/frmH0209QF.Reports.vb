@@ -8,10 +8,10 @@ Partial Public Class frmH0209QF
     ''' <summary>
     ''' Lazy: each report is built only when the caller enumerates it.
     ''' </summary>
-    Private Iterator Function CreateReports(ByVal r As List(Of Frm受注書類印刷QF.OrderSlipDetail), ByVal copies As Integer) As IEnumerable(Of SectionReport)
+    Private Iterator Function CreateReports(ByVal details As List(Of Frm受注書類印刷QF.OrderSlipDetail), ByVal copies As Integer) As IEnumerable(Of SectionReport)
         For i As Integer = 1 To copies
             ' モデルをデータから作成する。 
-            Dim rptModel As Frm受注書類印刷QF.OrderSlip = New Frm受注書類印刷QF.OrderSlip(r)
+            Dim rptModel As Frm受注書類印刷QF.OrderSlip = New Frm受注書類印刷QF.OrderSlip(details)
 
             ' An order with no lines yields no report for this copy.
             If rptModel.Count > 0 Then

@@ -81,7 +81,7 @@ Partial Public Class frmH0209QF
                 If genmMode <> 処理Mode.新規 Then
                     If .intMGYO = 1 Then
                         '対象行をオレンジに変化
-                        Call ChageRowColor(MRow, Color.Orange)
+                        Call ChangeRowColor(MRow, Color.Orange)
                         '対象行を選択状態に設定
                         mrsMeisai(MRow, "JAN").Selectable = True
                     Else
