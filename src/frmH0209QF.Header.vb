@@ -106,13 +106,13 @@ Partial Public Class frmH0209QF
     ''' screen cannot run without its header layout.
     ''' </summary>
     Private Sub subXml_画面定義_Read()
-        Dim mstrFilePath As String = gstrAPL_PATH & C_FILE_MyXML
+        Dim strFilePath As String = gstrAPL_PATH & C_FILE_MyXML
         Dim objStreamReader As System.IO.StreamReader
         Dim objXmlDeserializer As System.Xml.Serialization.XmlSerializer
         objXmlDeserializer = New System.Xml.Serialization.XmlSerializer(GetType(XmlData))
         ' Encoding.Default is the system ANSI code page, so the settings file must be saved in
         ' that encoding, not UTF-8.
-        objStreamReader = New System.IO.StreamReader(mstrFilePath, System.Text.Encoding.Default)
+        objStreamReader = New System.IO.StreamReader(strFilePath, System.Text.Encoding.Default)
         Try
             mXml画面定義 = CType(objXmlDeserializer.Deserialize(objStreamReader), XmlData)
             objStreamReader.Close()
@@ -138,31 +138,31 @@ Partial Public Class frmH0209QF
         gudt項目Data(1).strName = mXml画面定義.XmlMyPrinter
 
         strData = Split(mXml画面定義.Xml区分, ",")
-        Call sub各項目定義変換処理(strData, 2)
+        Call sub各項目定義変換処理(strData, KeyCtrl.区分)
 
         strData = Split(mXml画面定義.Xml店舗, ",")
-        Call sub各項目定義変換処理(strData, 3)
+        Call sub各項目定義変換処理(strData, KeyCtrl.店舗)
 
         strData = Split(mXml画面定義.Xml仕入先, ",")
-        Call sub各項目定義変換処理(strData, 4)
+        Call sub各項目定義変換処理(strData, KeyCtrl.仕入先)
 
         strData = Split(mXml画面定義.Xml担当者, ",")
-        Call sub各項目定義変換処理(strData, 5)
+        Call sub各項目定義変換処理(strData, KeyCtrl.担当者)
 
         strData = Split(mXml画面定義.Xml伝票印刷, ",")
-        Call sub各項目定義変換処理(strData, 6)
+        Call sub各項目定義変換処理(strData, KeyCtrl.伝票印刷)
 
         strData = Split(mXml画面定義.Xml納品日付, ",")
-        Call sub各項目定義変換処理(strData, 7)
+        Call sub各項目定義変換処理(strData, KeyCtrl.納品日付)
 
         strData = Split(mXml画面定義.Xml着時刻, ",")
-        Call sub各項目定義変換処理(strData, 8)
+        Call sub各項目定義変換処理(strData, KeyCtrl.着時刻)
 
         strData = Split(mXml画面定義.Xml処理日付, ",")
-        Call sub各項目定義変換処理(strData, 9)
+        Call sub各項目定義変換処理(strData, KeyCtrl.処理日付)
 
         strData = Split(mXml画面定義.Xml伝票番号, ",")
-        Call sub各項目定義変換処理(strData, 10)
+        Call sub各項目定義変換処理(strData, KeyCtrl.伝票番号)
 
     End Sub
     ''' <summary>
@@ -189,15 +189,15 @@ Partial Public Class frmH0209QF
 
         With Me
             '画面の初期化(Visibleのみ)
-            Call subSet画面項目属性(2, .lbl区分, .cboKUBUN)
+            Call subSet画面項目属性(KeyCtrl.区分, .lbl区分, .cboKUBUN)
             ' The print checkbox has no caption label.
-            Call subSet画面項目属性(6, Nothing, .chkPrint)
-            Call subSet画面項目属性(3, .lblTenpoCD, .txtTenpo, .lblTenpoNM)
-            Call subSet画面項目属性(4, .lblSiireCD, .txtSiire, .lblSiireNM)
-            Call subSet画面項目属性(5, .lblTantoCD, .txtTanto, .lblTantoNM)
-            Call subSet画面項目属性(9, .lblSDate, .txtSDate)
-            Call subSet画面項目属性(7, .lblDDate, .txtNDate)
-            Call subSet画面項目属性(10, .lblDenp, .txtDenp)
+            Call subSet画面項目属性(KeyCtrl.伝票印刷, Nothing, .chkPrint)
+            Call subSet画面項目属性(KeyCtrl.店舗, .lblTenpoCD, .txtTenpo, .lblTenpoNM)
+            Call subSet画面項目属性(KeyCtrl.仕入先, .lblSiireCD, .txtSiire, .lblSiireNM)
+            Call subSet画面項目属性(KeyCtrl.担当者, .lblTantoCD, .txtTanto, .lblTantoNM)
+            Call subSet画面項目属性(KeyCtrl.処理日付, .lblSDate, .txtSDate)
+            Call subSet画面項目属性(KeyCtrl.納品日付, .lblDDate, .txtNDate)
+            Call subSet画面項目属性(KeyCtrl.伝票番号, .lblDenp, .txtDenp)
         End With
 
     End Sub
@@ -229,7 +229,7 @@ Partial Public Class frmH0209QF
                     lblコメント.Visible = True
                 End If
                 ' lblSOUGAKU is only ever shown here, never hidden.
-                If intI = 4 Then
+                If intI = KeyCtrl.仕入先 Then
                     lblSOUGAKU.Visible = True
                 End If
             End If
@@ -354,15 +354,15 @@ Partial Public Class frmH0209QF
     ''' </summary>
     Private Sub subInit_KeyControl(ByVal bln初期化 As Boolean)
 
-        For intI As Integer = 2 To 10
+        For intI As Integer = KeyCtrl.区分 To KeyCtrl.伝票番号
             If gudt項目Data(intI).intInit > 0 Or bln初期化 Then
                 ' mblnChk_Cancel stays True while values are filled in and is cleared only after
                 ' the loop.
                 mblnChk_Cancel = True
                 Select Case intI
-                    Case 2
+                    Case KeyCtrl.区分
                         cboKUBUN.SelectedIndex() = 0
-                    Case 3
+                    Case KeyCtrl.店舗
                         ' A processing store of 99999 falls back to the default store.
                         If gintIni処理店舗 <> 99999 Then
                             mctrlKey(intI).Text = gintIni処理店舗.ToString
@@ -371,17 +371,17 @@ Partial Public Class frmH0209QF
                             mctrlKey(intI).Text = gintIni店舗.ToString
                             lblTenpoNM.Text = fncGetNM_MyTable(gdtbTENPO, gintIni店舗)
                         End If
-                    Case 4
+                    Case KeyCtrl.仕入先
                         mctrlKey(intI).Text = gudt項目Data(intI).strNewSet
                         lblSiireNM.Text = "" : lblSOUGAKU.Text = ""
-                    Case 5
+                    Case KeyCtrl.担当者
                         mctrlKey(intI).Text = glngIni担当者.ToString
                         lblTantoNM.Text = fncGetNM_MyTable(gdtbTANTO, glngIni担当者)
-                    Case 6
+                    Case KeyCtrl.伝票印刷
                         ' strNewSet is converted implicitly, so it must read True, False or a
                         ' number.
                         chkPrint.Checked = gudt項目Data(intI).strNewSet
-                    Case 7, 9 '納品日付
+                    Case KeyCtrl.納品日付, KeyCtrl.処理日付 '納品日付
                         ' A blank or zero setting leaves the date empty; any other number puts
                         ' today's date in. A non-numeric setting throws.
                         If Trim(gudt項目Data(intI).strNewSet) = "" _
@@ -390,7 +390,7 @@ Partial Public Class frmH0209QF
                         Else
                             mctrlKey(intI).Text = Format(Today(), "yyyy/MM/dd")
                         End If
-                    Case 8
+                    Case KeyCtrl.着時刻
                         If cbo着時刻.Items.Count > 0 Then
                             cbo着時刻.SelectedIndex = 0
                         End If
@@ -409,14 +409,14 @@ Partial Public Class frmH0209QF
     Private Sub subSetFocus_KeyControl()
 
         mblnChk_Cancel = True
-        For intI As Integer = 2 To 10
+        For intI As Integer = KeyCtrl.区分 To KeyCtrl.伝票番号
             If gudt項目Data(intI).intFocus > 0 Then
                 mctrlKey(intI).Focus()
                 mblnChk_Cancel = False
                 Exit Sub
             End If
         Next
-        mctrlKey(2).Focus()
+        mctrlKey(KeyCtrl.区分).Focus()
         mblnChk_Cancel = False
 
     End Sub
@@ -427,22 +427,22 @@ Partial Public Class frmH0209QF
     ''' </summary>
     Private Function fncCheck_HeddaKeyValue() As Boolean
         Dim strMSG As String = ""
-        Dim intI As Integer = 3 '最初にフォーカスを受ける予定の項目番号
+        Dim intI As Integer = KeyCtrl.店舗 '最初にフォーカスを受ける予定の項目番号
 
-        For intI = 3 To 10
+        For intI = KeyCtrl.店舗 To KeyCtrl.伝票番号
             If mctrlKey(intI).Text = "" Then
                 Select Case intI
-                    Case 3
+                    Case KeyCtrl.店舗
                         strMSG = "店舗番号の入力がありません"
-                    Case 4
+                    Case KeyCtrl.仕入先
                         strMSG = "仕入先の入力がありません"
-                    Case 5
+                    Case KeyCtrl.担当者
                         strMSG = "担当者の入力がありません"
-                    Case 7
+                    Case KeyCtrl.納品日付
                         strMSG = "納品日付の入力がありません"
-                    Case 9
+                    Case KeyCtrl.処理日付
                         strMSG = "処理日の入力がありません"
-                    Case 10
+                    Case KeyCtrl.伝票番号
                         strMSG = "伝票番号の入力がありません"
                 End Select
                 Exit For
@@ -458,17 +458,17 @@ Partial Public Class frmH0209QF
         ' is reported.
         If fncGetNM_MyTable(gdtbTENPO, CInt(txtTenpo.Text)) = "未登録" Then
             strMSG = "店舗番号の登録がありません"
-            intI = 3
+            intI = KeyCtrl.店舗
         End If
 
         If strMSG = "" AndAlso fncGetNM_MyTable(gdtbSIIRE, CInt(txtSiire.Text)) = "未登録" Then
             strMSG = "仕入先の登録がありません"
-            intI = 4
+            intI = KeyCtrl.仕入先
         End If
 
         If strMSG = "" AndAlso fncGetNM_MyTable(gdtbTANTO, CInt(txtTanto.Text)) = "未登録" Then
             strMSG = "担当者番号の登録がありません"
-            intI = 5
+            intI = KeyCtrl.担当者
         End If
 
         If strMSG <> "" Then
@@ -477,7 +477,7 @@ Partial Public Class frmH0209QF
         End If
 
         ' A slip number of zero, such as "0" or "000", fails without a message.
-        If CInt(mctrlKey(10).Text.Trim) = 0 Then Return False
+        If CInt(mctrlKey(KeyCtrl.伝票番号).Text.Trim) = 0 Then Return False
         Return True
 
     End Function
@@ -489,15 +489,15 @@ Partial Public Class frmH0209QF
         Dim strMSG As String = ""
         Dim intI As Integer = 0 '最初にフォーカスを受ける予定の項目番号
 
-        For intI = 3 To 10
+        For intI = KeyCtrl.店舗 To KeyCtrl.伝票番号
             ' Slots 8 and 6 are skipped; other slots without a case here give no message.
-            If intI <> 8 And intI <> 6 Then '着時刻
+            If intI <> KeyCtrl.着時刻 And intI <> KeyCtrl.伝票印刷 Then '着時刻
                 If fncCheck_CLng(Me.mctrlKey(intI).Text) = 0 Then
                     Select Case intI
-                        Case 3
+                        Case KeyCtrl.店舗
                             strMSG = "店舗の入力がありません"
                             Exit For
-                        Case 10
+                        Case KeyCtrl.伝票番号
                             strMSG = "伝票番号の入力がありません"
                             Exit For
                     End Select
@@ -522,19 +522,19 @@ Partial Public Class frmH0209QF
 
     End Sub
     Private Sub HeddaControl_GotFocus(sender As Object, e As EventArgs) Handles txtSDate.GotFocus, txtDenp.GotFocus, txtNDate.GotFocus, txtTenpo.GotFocus, txtTanto.GotFocus, txtSiire.GotFocus, chkPrint.GotFocus, cboKUBUN.GotFocus
-        Dim intttt As Integer = 0
+        Dim intKey As Integer = 0
         ' The flag skips one guide update and is then cleared.
         If gblnFlgGuidMsg残す Then gblnFlgGuidMsg残す = False : Exit Sub
 
         ' Tag must hold the control's slot number as an integer; a missing or non-numeric Tag
         ' throws.
-        intttt = CInt(CType(sender, Control).Tag)
+        intKey = CInt(CType(sender, Control).Tag)
 
-        CntFP.mcntFPstrMsg = gudt項目Data(intttt).strMemo1
+        CntFP.mcntFPstrMsg = gudt項目Data(intKey).strMemo1
         CntFP.cntsubFP_Disp(5)
 
         ' Only the checkbox is highlighted; chkPrint_Leave restores it.
-        If CType(sender, Control).GetType Is GetType(CheckBox) Then
+        If sender.GetType Is GetType(CheckBox) Then
             CType(sender, Control).BackColor = Color.Orange
         End If
     End Sub
