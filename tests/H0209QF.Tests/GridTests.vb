@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Issue 3: lines typed into the detail grid of a new slip.
+' Lines typed into the detail grid of a new slip.
 Public Class GridTests
 
     ' A new slip for supplier 1001 (or the one given) with the grid open on its first line.

@@ -2,7 +2,7 @@ Imports Xunit
 Imports Frm受注書類印刷QF
 Imports clsHACY.ClsHACY
 
-' J10, J11: the order history (F5) and the slip printing (F10).
+' The order history (F5) and the slip printing (F10).
 Public Class HistoryPrintTests
 
     ' A saved slip of store 1, KUBN 1 (lines numbered GYO 1, 2, … as saved).

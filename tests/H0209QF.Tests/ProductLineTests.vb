@@ -1,7 +1,7 @@
 Imports Xunit
 Imports GrapeCity.Win.MultiRow
 
-' Issue 4 (J5, 区分 1): product lines filled from the masters by code, 品番 and the searches.
+' Product lines (区分 1) filled from the masters by code, 品番 and the searches.
 Public Class ProductLineTests
 
     ' 区分 1 then a code on the current row.

@@ -1,7 +1,7 @@
 Imports Oracle.DataAccess.Client
 Imports Xunit
 
-' Issue 5: the slip header and a slip's life in HACYU (J3, J4, J6-J9).
+' The slip header and a slip's life in HACYU.
 Public Class SlipTests
 
     ' A new slip with one 送料 line (3 x 120) saved by F12; gives its number.

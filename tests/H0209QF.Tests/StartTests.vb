@@ -1,6 +1,6 @@
 Imports Xunit
 
-' J1, J2, J12, J13: the screen as it starts, closes, changes staff and takes keys.
+' The screen as it starts, closes, changes staff and takes keys.
 Public Class StartTests
 
     <Fact>
