@@ -264,7 +264,7 @@ Partial Public Class frmH0209QF
     End Sub
 
     Private Sub EditingControl_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
-        Dim cellTemplate = DirectCast(mrsMeisai.CurrentCell, NumericUpDownCell)
+        Dim cell = DirectCast(mrsMeisai.CurrentCell, NumericUpDownCell)
 
         Select Case e.KeyChar
             ' Enter passes through unchanged so the grid still handles it.
@@ -274,13 +274,13 @@ Partial Public Class frmH0209QF
             'BackSpaceキーが押されるのであれば何もしない
             Case "-"c
                 ' A minus sign is accepted only when the cell's Minimum allows negative values.
-                If cellTemplate.Minimum >= 0 Then
+                If cell.Minimum >= 0 Then
                     'マイナス入力が不可である場合、キー入力を無効にする
                     e.Handled = True
                 End If
             Case "."c
                 ' A decimal point is rejected when the cell takes whole numbers only.
-                If cellTemplate.DecimalPlaces = 0 Then
+                If cell.DecimalPlaces = 0 Then
                     e.Handled = True
                 End If
             Case Else
@@ -289,16 +289,13 @@ Partial Public Class frmH0209QF
                 txt = DirectCast(sender, System.Windows.Forms.Control)
 
                 If txt.Text IsNot Nothing Then
-                    Dim str As String
-                    Dim strCopy As String = txt.Text
-                    Dim dot As Integer
-                    str = strCopy
-                    dot = strCopy.IndexOf("."c)
+                    Dim str As String = txt.Text
+                    Dim dot As Integer = str.IndexOf("."c)
                     If dot >= 0 Then
-                        str = strCopy.Substring(0, dot)
+                        str = str.Substring(0, dot)
                     End If
                     str = str.Replace(",", "")
-                    If Len(str) > cellTemplate.Maximum.ToString.Length Then
+                    If Len(str) > cell.Maximum.ToString.Length Then
                         e.Handled = True
                     End If
                 End If
